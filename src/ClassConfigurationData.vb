@@ -548,7 +548,7 @@ Public Class cListaIngressi
             ' Index 0 and 1 map to column suffixes 1 and 2, e.g. i=0 reads "CC_WebCam1_State".
             For i = 0 To 1
 
-                .WebCamState(i) = myRow.Item("CC_WebCam" & i + 1 & "_State")
+                .WebCamStato(i) = myRow.Item("CC_WebCam" & i + 1 & "_State")
                 .WebCamDevice(i) = myRow.Item("CC_WebCam" & i + 1 & "_Device").ToString.Trim
                 .WebCamImageUri(i) = myRow.Item("CC_WebCam" & i + 1 & "_ImageUri").ToString.Trim
                 .WebCamRate(i) = myRow.Item("CC_WebCam" & i + 1 & "_Rate")

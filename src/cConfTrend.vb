@@ -59,7 +59,7 @@ Public Class cConfTrend
             dbParam.Value = p.AllarmeColore(ii)
 
             dbParam = Comm.Parameters.Add("@VisRT" & ii + 1, Data.SqlDbType.Bit)
-            dbParam.Value = p.VisualizzatoRT(ii)
+            dbParam.Value = p.VisRealTime(ii)
 
         Next
 
@@ -94,7 +94,7 @@ Public Class cConfTrend
                 If .AllarmeIng(ii) = "" Then
                     .AllarmeIng(ii) = VariabiliGlobali.gNessuno
                 End If
-                .VisualizzatoRT(ii) = myRow("CV_VisRT" & ii + 1)
+                .VisRealTime(ii) = myRow("CV_VisRT" & ii + 1)
             Next
 
             .Aggiornamento = myRow("CV_Aggiornamento")

@@ -74,7 +74,7 @@ Public Class cConfUscite
             Try
                 Dim first As Boolean = True
                 Dim commonIP As String = "192.168.1.130"
-                For Each u As cIngresso In Me.mTipi.Values
+                For Each u As cUscita In Me.mTipi.Values
                     If first Then
                         commonIP = u.NodoIP
                         first = False
@@ -92,7 +92,7 @@ Public Class cConfUscite
                 ' The IDs are collected first and removed afterwards, because removing from mTipi
                 ' while iterating its Values would break the For Each.
                 Dim al As New List(Of String)
-                For Each u As cIngresso In Me.mTipi.Values
+                For Each u As cUscita In Me.mTipi.Values
                     If u.Dispositivo <> mUnicoDispositivo Then
                         al.Add(u.ID)
                     End If

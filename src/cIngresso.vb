@@ -64,7 +64,7 @@ Public Class cIngresso
     End Enum
 
     Private mID As String
-    Public Property ID() As String
+    Public Property ID() As String Implements IManutenzione.ID
         Get
             Return mID
         End Get
@@ -77,12 +77,32 @@ Public Class cIngresso
     End Property
 
     Private mAbilitato As Boolean
-    Public Property Abilitato() As Boolean
+    Public Property Abilitato() As Boolean Implements IManutenzione.Abilitato
         Get
             Return mAbilitato
         End Get
         Set(ByVal Value As Boolean)
             mAbilitato = Value
+        End Set
+    End Property
+
+    Private mComResult As Integer
+    Public Property ComResult() As Integer Implements IManutenzione.ComResult
+        Get
+            Return mComResult
+        End Get
+        Set(ByVal Value As Integer)
+            mComResult = Value
+        End Set
+    End Property
+
+    Private mFullAddress As String
+    Public Property FullAddress() As String Implements IManutenzione.FullAddress
+        Get
+            Return mFullAddress
+        End Get
+        Set(ByVal Value As String)
+            mFullAddress = Value
         End Set
     End Property
 

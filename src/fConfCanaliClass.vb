@@ -398,19 +398,19 @@ Public Class fConfCanaliClass
             .ID, .NomeIngresso, StringaTipoIngresso(.TipoIngresso), StringaTipoAbilita(.Abilitato), StringaTipoAbilita(.InManutenzione), StringaTipoAbilita(.InCalibrazione), _
             myDisp.Nome, .TempoCampionamento, StringaTipoCom(.TipoCom), StringaTipoAbilita(.DataLogger), .TempoDownload, _
             .Porta, .NodoIP, .NodoSeriale, .Indirizzo, .UnitaMisura, .ScalaA, .ScalaB, .Decimali, _
-            StringaTipoAllarme(.Allarmi(0)), .SetPoint(0), .Ritardo(0), _
+            StringaTipoAllarme(.Allarme(0)), .SetPoint(0), .Ritardo(0), _
             ListaCriticita.GetLevelByID(.Criticita(0)), _
             StringaTipoAttività(.Attivita1(0)), .Uscita1(0), _
             StringaTipoAttività(.Attivita2(0)), .Uscita2(0), _
-            StringaTipoAllarme(.Allarmi(1)), .SetPoint(1), .Ritardo(1), _
+            StringaTipoAllarme(.Allarme(1)), .SetPoint(1), .Ritardo(1), _
             ListaCriticita.GetLevelByID( _
             .Criticita(1)), StringaTipoAttività(.Attivita1(1)), .Uscita1(1), _
             StringaTipoAttività(.Attivita2(1)), .Uscita2(1), _
-            StringaTipoAllarme(.Allarmi(2)), .SetPoint(2), .Ritardo(2), _
+            StringaTipoAllarme(.Allarme(2)), .SetPoint(2), .Ritardo(2), _
             ListaCriticita.GetLevelByID( _
             .Criticita(2)), StringaTipoAttività(.Attivita1(2)), .Uscita1(2), _
             StringaTipoAttività(.Attivita2(2)), .Uscita2(2), _
-            StringaTipoAllarme(.Allarmi(3)), .SetPoint(3), .Ritardo(3), _
+            StringaTipoAllarme(.Allarme(3)), .SetPoint(3), .Ritardo(3), _
             ListaCriticita.GetLevelByID( _
             .Criticita(3)), StringaTipoAttività(.Attivita1(3)), .Uscita1(3), _
             StringaTipoAttività(.Attivita2(3)), .Uscita2(3), _

@@ -103,13 +103,13 @@ Public Class fConfTrendClass
                  .IDIngresso(2), _
                 StringaTipoColore(.Colore(2)), _
                 .AllarmeIng(0), StringaAllarme(.AllarmeIng(0), .AllarmeIndex(0)), StringaTipoColore(.AllarmeColore(0)), _
-                .Abilita(0), _
-                .AllarmeIng(1), StringaAllarme(.AllarmeIng(1), .AllarmeIndex(2)), StringaTipoColore(.AllarmeColore(1)), _
-                .Abilita(1), _
-                .AllarmeIng(2), StringaAllarme(.AllarmeIng(2), .AllarmeIndex(3)), StringaTipoColore(.AllarmeColore(2)), _
-                .Abilita(2), _
-                .AllarmeIng(3), StringaAllarme(.AllarmeIng(3), .AllarmeIndex(4)), StringaTipoColore(.AllarmeColore(3)), _
-                .Abilita(3), _
+                .VisRealTime(0), _
+                .AllarmeIng(1), StringaAllarme(.AllarmeIng(1), .AllarmeIndex(1)), StringaTipoColore(.AllarmeColore(1)), _
+                .VisRealTime(1), _
+                .AllarmeIng(2), StringaAllarme(.AllarmeIng(2), .AllarmeIndex(2)), StringaTipoColore(.AllarmeColore(2)), _
+                .VisRealTime(2), _
+                .AllarmeIng(3), StringaAllarme(.AllarmeIng(3), .AllarmeIndex(3)), StringaTipoColore(.AllarmeColore(3)), _
+                .VisRealTime(3), _
                 .AggToString(), .ZoomToString())
             ' Returns 0 when the page description equals str, otherwise 1.
             If myObj.Descrizione = str Then
@@ -129,14 +129,15 @@ Public Class fConfTrendClass
         End If
     End Function
     ''' <summary>
-    ''' Returns the "No" text when no input is chosen or the input is not in ListaCan.
+    ''' Returns the "No" text when no input or alarm is chosen or the input is not in ListaCan.
+    ''' index is the alarm number, 1-based (0 = none).
     ''' </summary>
     Private Function StringaAllarme(ByVal ing As String, ByVal index As Integer) As String
         Dim res As String = mNo
         If ing <> mNessuno Then
             If ListaCan.Tipi.Contains(ing) Then
                 Dim myIng As cIngresso = CType(ListaCan.Tipi.Item(ing), cIngresso)
-                res = StringaTipoAllarme(myIng.TipoAllarme(index))
+                If index > 0 Then res = StringaTipoAllarme(myIng.Allarme(index - 1))
             End If
         End If
         StringaAllarme = res

@@ -86,7 +86,7 @@ Public Class fNuovaUscita
     ''' mNuovo must be set before ShowDialog, because Load reads it to choose the title and whether
     ''' to fill in defaults.
     ''' </summary>
-    Public Function MyShowDialog(ByVal iNuovo As Boolean) As System.Windows.Forms.DialogResult
+    Public Function MyShowDialog(ByVal iNuovo As Boolean) As System.Windows.Forms.DialogResult Implements ClassiBase.IMyDlgFormGroup(Of cUscita, GestioneUtenti.cListaGruppi, GestioneUtenti.cUtente).MyShowDialog
         mNuovo = iNuovo
         Return Me.ShowDialog()
     End Function

@@ -3,7 +3,7 @@ Imports ClassiBase
 Imports GestioneUtenti
 Partial Public Class fNuovoInput
     Inherits System.Windows.Forms.Form
-    Implements ClassiBase.IMyDlgFormGroup(Of ClassiBase.cIngresso, GestioneUtenti.cListaGruppi, GestioneUtenti.cUtente)
+    Implements ClassiBase.IMyDlgFormGroup(Of cIngresso, GestioneUtenti.cListaGruppi, GestioneUtenti.cUtente)
 
     Private Function ValidaCampi() As Boolean
         Dim res As Boolean = True
@@ -99,7 +99,7 @@ Partial Public Class fNuovoInput
                     ' Only alarms 0-3 have a type and setpoint. The fifth alarm is handled below
                     ' with delay, criticality, actions and outputs only.
                     For i = 0 To 3
-                        .Tra(i) = CType(MyCBAll(i).SelectedIndex, cIngresso.TIPO_ALLARME)
+                        .Allarme(i) = CType(MyCBAll(i).SelectedIndex, cIngresso.TIPO_ALLARME)
                         ' The setpoint is narrowed from Decimal to Single, so very long fractions
                         ' lose precision.
                         .SetPoint(i) = CSng(MyNUDSp(i).Value)
@@ -449,7 +449,7 @@ Partial Public Class fNuovoInput
             For i = 0 To 3
                 ' Setting the alarm type fires ChangeAllarm. That enables or disables the row and
                 ' may reset its actions to 0, which is why the actions are assigned after it.
-                MyCBAll(i).SelectedIndex = MyIngr.Tra(i)
+                MyCBAll(i).SelectedIndex = MyIngr.Allarme(i)
                 MyCBCrit(i).SelectedIndex = MyIngr.Criticita(i)
                 MyNUDSp(i).Value = MyIngr.SetPoint(i)
                 MyNUDRit(i).Value = MyIngr.Ritardo(i)

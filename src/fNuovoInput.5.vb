@@ -22,7 +22,7 @@ Partial Public Class fNuovoInput
     ''' file leaves the previous text in place. Calling this again with another language only
     ''' overwrites the entries that language defines.
     ''' </summary>
-    Public Sub UpdateLanguage(ByVal Lang As cLanguage) Implements IMyDlgForm(Of cIngresso, cListaGruppi, cUtente).UpdateLanguage
+    Public Sub UpdateLanguage(ByVal Lang As cLanguage) Implements IMyDlgFormGroup(Of cIngresso, cListaGruppi, cUtente).UpdateLanguage
         mLang = Lang
         ' The lookups in this block read from the section selected here. If the section is not
         ' found, the whole block is skipped and every field and label keeps its earlier value.
