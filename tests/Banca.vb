@@ -1,0 +1,67 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports SqlServer
+
+''' <summary>
+''' A fresh SQL Server stand-in on a free loopback port, with empty databases made from sql/, and
+''' a folder holding one driver description.
+''' </summary>
+Public Class Banca
+    Implements IDisposable
+
+    Public ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), "cc" & Guid.NewGuid.ToString("N"))
+    Public ReadOnly Dispositivi As String = Path.Combine(Cartella, "Dispositivi")
+    Private ReadOnly mServer As TdsServer
+
+    Public Sub New()
+        Dim radice As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(radice, "sql"))
+            radice = Path.GetDirectoryName(radice.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        mServer = New TdsServer(Path.Combine(Cartella, "dati"), Path.Combine(radice, "sql"))
+        mServer.Start(0)
+        Directory.CreateDirectory(Dispositivi)
+        File.WriteAllText(Path.Combine(Dispositivi, "plc.xml"),
+            "<Drivers><Device name=""PLC Uno"" ID=""PLC1"">" &
+            "<Var name=""Temperatura"" ID=""T"" type=""Analog"" address=""10"" read=""True"" write=""False"" DataLoggerSupport=""True""/>" &
+            "<Var name=""Porta"" ID=""P"" type=""Digital"" address=""20"" read=""True"" write=""True"" DataLoggerSupport=""False""/>" &
+            "</Device><Device name=""PLC Due"" ID=""PLC2"">" &
+            "<Var name=""Livello"" ID=""L"" type=""Analog"" address=""5"" read=""True"" write=""False"" DataLoggerSupport=""True""/>" &
+            "</Device></Drivers>")
+    End Sub
+
+    Public ReadOnly Property Conf() As String
+        Get
+            Return "Data Source=127.0.0.1," & mServer.Port & ";Initial Catalog=CEAMTF_CONFIG;User ID=sa;Password=x;Pooling=false"
+        End Get
+    End Property
+
+    Public ReadOnly Property Act() As String
+        Get
+            Return Conf.Replace("CEAMTF_CONFIG", "CEAMTF")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Runs sql on the configuration database (or cnn) with the values as @p0, @p1…
+    ''' </summary>
+    Public Function Tabella(ByVal sql As String, ByVal ParamArray valori() As Object) As DataTable
+        Return TabellaSu(Conf, sql, valori)
+    End Function
+
+    Public Function TabellaSu(ByVal cnn As String, ByVal sql As String, ByVal ParamArray valori() As Object) As DataTable
+        Using c As New SqlConnection(cnn), a As New SqlDataAdapter(sql, c)
+            For i As Integer = 0 To valori.Length - 1
+                a.SelectCommand.Parameters.AddWithValue("@p" & i, valori(i))
+            Next
+            Dim t As New DataTable
+            a.Fill(t)
+            Return t
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mServer.Stop()
+        Directory.Delete(Cartella, True)
+    End Sub
+End Class
