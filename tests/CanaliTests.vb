@@ -1,4 +1,5 @@
 Imports ConfigurazioneCanali
+Imports Tests.Automa
 Imports Xunit
 
 Public Class CanaliTests
@@ -30,6 +31,45 @@ Public Class CanaliTests
         Dim f As fConfCanali = Finestra()
         Assert.Equal(3, Griglia(f, "dgwCrit").Rows.Count)
         Assert.Equal(0, Griglia(f, "dgwConfCanali").Rows.Count)
-        f.Close()
+        Esegui(AddressOf f.Close)
+    End Sub
+    ''' <summary>
+    ''' Fills the input dialog for an input ID of the kind tipo on device PLC Uno over Ethernet.
+    ''' </summary>
+    Private Shared Sub Compila(ByVal d As Control, ByVal id As String, ByVal tipo As Integer, ByVal ip As String)
+        Trova(Of TextBox)(d, "tbId").Text = id
+        Trova(Of ComboBox)(d, "cbTipoIngresso").SelectedIndex = tipo
+        Trova(Of ComboBox)(d, "cbSonda").SelectedItem = "PLC Uno"
+        Trova(Of ComboBox)(d, "cbCom").SelectedIndex = 2
+        Trova(Of TextBox)(d, "tbNodoIp").Text = ip
+    End Sub
+
+    <Fact>
+    Public Sub NuovoIngressoRifiutaIDVuotoEIPErratoPoiSiSalva()
+        Dim f As fConfCanali = Finestra()
+        Esegui(Sub() Comando(f, "Nuovo"),
+               Sub(d)
+                   Compila(d, "", 0, "10.0.0.5")
+                   Clic(d, "OK_Button")
+                   Compila(d, "T1", 0, "10.0.0.999")
+                   Clic(d, "OK_Button")
+                   Compila(d, "T1", 0, "10.0.0.5")
+                   Trova(Of ComboBox)(d, "cbAll1").SelectedIndex = 1
+                   Trova(Of NumericUpDown)(d, "nudSp1").Value = 40
+                   Trova(Of ComboBox)(d, "cbAz11").SelectedIndex = 1
+                   Clic(d, "OK_Button")
+               End Sub, Premi(DialogResult.OK), Premi(DialogResult.OK))
+        Assert.Equal({"Il campo ID non può essere nullo", "Indirizzo IP non valido"}, Messaggi)
+        Assert.Equal("PLC Uno", Griglia(f, "dgwConfCanali").Rows(0).Cells(6).Value)
+        Esegui(Sub() Comando(f, "Salva"))
+        Dim riga As DataRow = Db.Tabella("SELECT * FROM ConfCanali").Rows(0)
+        Assert.Equal("T1", riga("CC_ID"))
+        Assert.Equal("PLC1", riga("CC_Dispositivo"))
+        Assert.Equal("10.0.0.5", riga("CC_NodoIp"))
+        Assert.Equal(40.0F, riga("CC_Sp1"))
+        Assert.Equal(1, CInt(riga("CC_Allarme1")))
+        Assert.Equal(1, CInt(riga("CC_Attivita11")))
+        Assert.Equal(3, Db.Tabella("SELECT * FROM CriticitaAllarmi").Rows.Count)
+        Esegui(AddressOf f.Close)
     End Sub
 End Class
