@@ -4,7 +4,7 @@ Imports SqlServer
 
 ''' <summary>
 ''' A fresh SQL Server stand-in on a free loopback port, with empty databases made from sql/, and
-''' a folder holding one driver description.
+''' a folder holding one driver description; Avvio's settings point at both.
 ''' </summary>
 Public Class Banca
     Implements IDisposable
@@ -28,6 +28,14 @@ Public Class Banca
             "</Device><Device name=""PLC Due"" ID=""PLC2"">" &
             "<Var name=""Livello"" ID=""L"" type=""Analog"" address=""5"" read=""True"" write=""False"" DataLoggerSupport=""True""/>" &
             "</Device></Drivers>")
+        ' Avvio, the start, reads these settings when it sets up the windows and classes.
+        Avvio.Avvio.Impostazioni.Clear()
+        Avvio.Avvio.Impostazioni("ConnectionStringConf") = Conf
+        Avvio.Avvio.Impostazioni("ConnectionStringAct") = Act
+        Avvio.Avvio.Impostazioni("Path") = Dispositivi
+        Avvio.Avvio.Impostazioni("SaveDirectory") = Cartella
+        Avvio.Avvio.Impostazioni("IDUtente") = "1"
+        Avvio.Avvio.Impostazioni("GruppiUtente") = "1"
     End Sub
 
     Public ReadOnly Property Conf() As String

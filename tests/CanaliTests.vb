@@ -12,14 +12,7 @@ Public Class CanaliTests
     End Sub
 
     Private Function Finestra() As fConfCanali
-        Dim f As New fConfCanali
-        f.ConnectionStringConf = Db.Conf
-        f.ConnectionString = Db.Act
-        f.Path = Db.Dispositivi
-        f.SaveDirectory = Db.Cartella
-        f.Show()
-        Assert.True(f.CaricaDati())
-        Return f
+        Return CType(Avvio.Avvio.CreaFinestra("canali"), fConfCanali)
     End Function
 
     Private Shared Function Griglia(ByVal f As Form, ByVal nome As String) As DataGridView
