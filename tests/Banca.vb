@@ -68,6 +68,24 @@ Public Class Banca
         End Using
     End Function
 
+    ''' <summary>
+    ''' Inserts a row into table nome with the given column/value pairs; every other column gets 0, ""
+    ''' when it holds text, NULL when it holds a date (an identity column is left to the database).
+    ''' </summary>
+    Public Sub Inserisci(ByVal nome As String, ByVal ParamArray colonneValori() As Object)
+        Dim valori As New Dictionary(Of String, Object)
+        For i As Integer = 0 To colonneValori.Length - 1 Step 2
+            valori(CStr(colonneValori(i))) = colonneValori(i + 1)
+        Next
+        For Each c As DataColumn In Tabella("SELECT * FROM " & nome).Columns
+            If Not valori.ContainsKey(c.ColumnName) AndAlso c.ColumnName <> "GD_ID" Then
+                valori(c.ColumnName) = If(c.DataType Is GetType(String), CObj(""), If(c.DataType Is GetType(Date), DBNull.Value, CObj(0)))
+            End If
+        Next
+        Tabella("insert into " & nome & " (" & String.Join(",", valori.Keys) & ") values (" &
+                String.Join(",", valori.Keys.Select(Function(k, i) "@p" & i)) & ")", valori.Values.ToArray)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         mServer.Stop()
         Directory.Delete(Cartella, True)

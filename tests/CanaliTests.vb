@@ -65,4 +65,42 @@ Public Class CanaliTests
         Assert.Equal(3, Db.Tabella("SELECT * FROM CriticitaAllarmi").Rows.Count)
         Esegui(AddressOf f.Close)
     End Sub
+
+    ''' <summary>
+    ''' Seeds input T1 (Ethernet, device PLC1) and opens the inputs window with the grid on T1.
+    ''' </summary>
+    Private Function FinestraConT1() As fConfCanali
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Dispositivo", "PLC1", "CC_TipoCom", 2, "CC_NodoIp", "10.0.0.5",
+                     "CC_Porta", 502, "CC_TempoCampionamento", 30, "CC_TempoDownload", 30)
+        Dim f As fConfCanali = Finestra()
+        Griglia(f, "dgwConfCanali").CurrentCell = Griglia(f, "dgwConfCanali").Rows(0).Cells(0)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub RinominareUnIngressoAccodaLaModificaDegliStorici()
+        Dim f As fConfCanali = FinestraConT1()
+        Esegui(Sub() Comando(f, "Modifica"), Sub(d)
+                                                 Trova(Of TextBox)(d, "tbId").Text = "T2"
+                                                 Clic(d, "OK_Button")
+                                             End Sub)
+        Esegui(Sub() Comando(f, "Salva"), Premi(DialogResult.Yes))
+        Assert.Equal({"Modificare gli storici dell'ingresso T1 in quelli dell'ingresso T2?"}, Messaggi)
+        Dim az As DataRow = Db.Tabella("SELECT * FROM GestioneDB").Rows(0)
+        Assert.Equal({"T1", "T2", "0"}, {az("GD_IDIngresso"), az("GD_IDIngressoCambia"), az("GD_Azione").ToString})
+        Assert.Equal("T2", Db.Tabella("SELECT CC_ID FROM ConfCanali").Rows(0)(0))
+        Esegui(AddressOf f.Close)
+    End Sub
+
+    <Fact>
+    Public Sub EliminareUnIngressoAccodaLaCancellazioneSoloSeConfermata()
+        Dim f As fConfCanali = FinestraConT1()
+        Esegui(Sub() Comando(f, "Elimina"), Premi(DialogResult.Yes))
+        Assert.Equal(0, Griglia(f, "dgwConfCanali").Rows.Count)
+        Esegui(Sub() Comando(f, "Salva"), Premi(DialogResult.Yes))
+        Dim az As DataRow = Db.Tabella("SELECT * FROM GestioneDB").Rows(0)
+        Assert.Equal({"T1", "1"}, {az("GD_IDIngresso"), az("GD_Azione").ToString})
+        Assert.Equal(0, Db.Tabella("SELECT * FROM ConfCanali").Rows.Count)
+        Esegui(AddressOf f.Close)
+    End Sub
 End Class
