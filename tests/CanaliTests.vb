@@ -103,4 +103,78 @@ Public Class CanaliTests
         Assert.Equal(0, Db.Tabella("SELECT * FROM ConfCanali").Rows.Count)
         Esegui(AddressOf f.Close)
     End Sub
+
+    ''' <summary>
+    ''' Another user changes the calibration flag after loading: the save shows fModificheDlg and,
+    ''' on overwrite, saves everything and logs both flag changes against the state read at save.
+    ''' </summary>
+    <Fact>
+    Public Sub SalvareDopoUnaModificaAltruiChiedeESalvaTuttoConIlRegistro()
+        Avvio.Avvio.Impostazioni("AbilitaManutenzione") = "True"
+        Db.Inserisci("Gruppi", "GR_ID", 1, "GR_Nome", "Forni", "GR_Attivo", True)
+        Db.Inserisci("CanaliGruppi", "CG_Canale", "T1", "CG_Gruppo", 1)
+        Db.Inserisci("Etichette", "ET_Ingresso", "T1", "ET_Nome", "Caldo", "ET_PrimoOperatore", 1, "ET_PrimoValore", 80)
+        Dim f As fConfCanali = FinestraConT1()
+        Db.Tabella("update ConfCanali set CC_InCalibrazione=1")
+        Esegui(Sub() Comando(f, "Modifica"), Sub(d)
+                                                 Trova(Of CheckBox)(d, "cbInManut").Checked = True
+                                                 Clic(d, "OK_Button")
+                                             End Sub)
+        Esegui(Sub() Comando(f, "Salva"), Sub(d) Clic(d, "Salva_Button"))
+        Dim riga As DataRow = Db.Tabella("SELECT * FROM ConfCanali").Rows(0)
+        Assert.Equal({True, False}, {riga("CC_InManutenzione"), riga("CC_InCalibrazione")})
+        Dim log As DataTable = Db.Tabella("SELECT SN_ID, SN_Campo, SN_Valore, SN_Utente FROM StatoManutenzione order by SN_Campo")
+        Assert.Equal({"T1", "0", "True", "1"}, log.Rows(0).ItemArray.Select(Function(v) v.ToString))
+        Assert.Equal({"T1", "1", "False", "1"}, log.Rows(1).ItemArray.Select(Function(v) v.ToString))
+        Assert.Equal(1, Db.Tabella("SELECT * FROM CanaliGruppi where CG_Canale='T1' and CG_Gruppo=1").Rows.Count)
+        Assert.Equal("Caldo", Db.Tabella("SELECT ET_Nome FROM Etichette where ET_Ingresso='T1'").Rows(0)(0))
+        Assert.Equal(3, Db.Tabella("SELECT * FROM CriticitaAllarmi").Rows.Count)
+        Esegui(AddressOf f.Close)
+    End Sub
+
+    ''' <summary>
+    ''' Avvio's canali verb: closing with an unsaved deletion asks to save, confirms the queued
+    ''' history deletion, asks to apply, and Avvio prints the answer.
+    ''' </summary>
+    <Fact>
+    Public Sub ChiudereConModificheChiedeDiSalvareEDiApplicare()
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Dispositivo", "PLC1", "CC_TempoCampionamento", 30, "CC_TempoDownload", 30)
+        Dim uscita As New IO.StringWriter
+        Dim precedente As IO.TextWriter = Console.Out
+        Console.SetOut(uscita)
+        Try
+            Esegui(Sub() Avvio.Avvio.Main({"canali"}),
+                   Sub(w)
+                       Griglia(w, "dgwConfCanali").CurrentCell = Griglia(w, "dgwConfCanali").Rows(0).Cells(0)
+                       Comando(w, "Elimina")
+                       w.Close()
+                   End Sub, Premi(DialogResult.Yes), Premi(DialogResult.Yes), Premi(DialogResult.Yes), Premi(DialogResult.Yes))
+        Finally
+            Console.SetOut(precedente)
+        End Try
+        Assert.Equal({"Elimina l'ingresso?", "Salvare le modifiche?", "Cancellare gli storici dell'ingresso T1?", "Applicare la configurazione salvata?"}, Messaggi)
+        Assert.Equal(0, Db.Tabella("SELECT * FROM ConfCanali").Rows.Count)
+        Assert.Contains("Applica: True", uscita.ToString)
+    End Sub
+
+    ''' <summary>
+    ''' With a language file the window, its grid headers, the base menu and the dialog's messages
+    ''' change; a key the file lacks keeps its text.
+    ''' </summary>
+    <Fact>
+    Public Sub IlFileDiLinguaTraduceFinestraMenuEMessaggi()
+        Dim lingua As String = IO.Path.Combine(Db.Cartella, "en.txt")
+        IO.File.WriteAllLines(lingua, {"[fConfCanali]", "Title=Inputs", "dgwConfCanaliCol1=Identifier",
+                                       "[fCollPlus]", "Nuovo=New", "[fNuovoInput]", "IDNullo=The ID is empty"})
+        Avvio.Avvio.Impostazioni("FileLingua") = lingua
+        Dim f As fConfCanali = Finestra()
+        Dim colonne As DataGridViewColumnCollection = Griglia(f, "dgwConfCanali").Columns
+        Assert.Equal({"Inputs", "Identifier", "Nome"}, {f.Text, colonne(0).HeaderText, colonne(1).HeaderText})
+        Esegui(Sub() Comando(f, "New"), Sub(d)
+                                            Clic(d, "OK_Button")
+                                            Clic(d, "Cancel_Button")
+                                        End Sub, Premi(DialogResult.OK))
+        Assert.Equal({"The ID is empty"}, Messaggi)
+        Esegui(AddressOf f.Close)
+    End Sub
 End Class
