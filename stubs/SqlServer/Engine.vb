@@ -24,8 +24,10 @@ Friend Module Engine
     Private ReadOnly ProcRx As New Regex("^(?:\s+|--[^\n]*)*(?:CREATE|ALTER)\s+(?:OR\s+ALTER\s+)?PROC(?:EDURE)?\s+([\w\.\[\]]+)(.*?)\bAS\b(.*)$", Opt)
     ' a new statement starting on a line of its own (T-SQL needs no semicolons)
     Private ReadOnly StmtRx As New Regex("\G[ \t\r]*(?:CREATE|INSERT|UPDATE|DELETE|DROP|ALTER)\b", Opt)
-    Private ReadOnly DateFormats As String() = {"yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-ddTHH:mm:ss.FFFFFFF",
-        "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-dd-MM HH:mm:ss.FFFFFFF", "yyyy-dd-MM HH:mm:ss", "yyyy-dd-MM HH:mm", "yyyy-dd-MM"}
+    ' Dates are stored as yyyy-MM-dd HH:mm:ss.fff; other text is read as a login with DATEFORMAT dmy
+    ' (Italian) reads it: yyyy-dd-MM first.
+    Private ReadOnly DateFormats As String() = {"yyyy-MM-dd HH:mm:ss.fff", "yyyy-MM-ddTHH:mm:ss.FFFFFFF", "yyyy-dd-MM HH:mm:ss", "yyyy-dd-MM HH:mm",
+        "yyyy-dd-MM", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd"}
 
     Function Open(file As String) As SqliteConnection
         ' WAL: readers are not blocked by another connection's open write transaction
@@ -258,12 +260,12 @@ Friend Module Engine
             Case "r8" : Return Convert.ToDouble(v, Inv)
             Case "dt" : Return ToDate(v)
             Case Else
-                If TypeOf v Is DateTime Then Return CDate(v).ToString("yyyy-MM-dd HH:mm:ss.FFF", Inv)
+                If TypeOf v Is DateTime Then Return CDate(v).ToString("yyyy-MM-dd HH:mm:ss.fff", Inv)
                 Return Convert.ToString(v, Inv)
         End Select
     End Function
 
-    ' A date value, or text as yyyy-MM-dd or else yyyy-dd-MM, within SQL Server's datetime range.
+    ' A date value, or text in one of DateFormats, within SQL Server's datetime range.
     Private Function ToDate(v As Object) As DateTime
         Dim d As DateTime
         If TypeOf v Is DateTime Then
