@@ -5,12 +5,12 @@ Imports ConfigurazioneCanali
 Imports GestioneUtenti
 
 ''' <summary>
-''' La parte dell'host: crea le finestre e le classi del progetto, le imposta da App.config e le
-''' avvia. Il primo argomento sceglie che cosa.
+''' The host's part: creates the project's windows and classes, sets them up from App.config and
+''' sets them going. The first argument chooses which.
 ''' </summary>
 Public Module Avvio
     ''' <summary>
-    ''' Le impostazioni (copia scrivibile di appSettings: un test può cambiarle).
+    ''' The settings (a writable copy of appSettings, so a test can change them).
     ''' </summary>
     Public Impostazioni As New NameValueCollection(ConfigurationManager.AppSettings)
 
@@ -23,14 +23,14 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' Un percorso relativo è relativo alla cartella dell'exe.
+    ''' A relative path is relative to the exe's folder.
     ''' </summary>
     Function Cartella(chiave As String) As String
         Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Imp(chiave))
     End Function
 
     ''' <summary>
-    ''' L'utente del login del sistema completo, qui dalle impostazioni.
+    ''' The user that the full system's login would give, here made from the settings.
     ''' </summary>
     Function Utente() As cUtente
         Dim u As New cUtente With {.ID = CShort(Val(Imp("IDUtente")))}
@@ -39,7 +39,8 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' Il file di lingua, già passato alle classi che le finestre non aggiornano; Nothing se non c'è.
+    ''' The language file, already handed to the classes that the windows do not update; Nothing
+    ''' when none is set.
     ''' </summary>
     Function Lingua() As cLanguage
         If Imp("FileLingua") = "" Then Return Nothing
@@ -49,8 +50,8 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' canali, uscite o trend: la finestra impostata, tradotta, mostrata (al Load passa le griglie
-    ''' al contenuto) e caricata. Nothing per un altro verbo.
+    ''' canali, uscite or trend: the window set up, translated, shown (its Load hands the grids to
+    ''' its content class) and loaded. Nothing for another verb.
     ''' </summary>
     Function CreaFinestra(verbo As String) As fCollPlus
         Dim f As fCollPlus
@@ -75,7 +76,7 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' Applica la coda degli storici ai due database e li ottimizza (avanzamento in fAzioniDB).
+    ''' Applies the queued history actions to both databases and shrinks them (progress in fAzioniDB).
     ''' </summary>
     Function Storici(out As IO.TextWriter) As Boolean
         Dim g As New cGestisciDB With {.ConnectionString = Imp("ConnectionStringConf"), .ConnectionStringAct = Imp("ConnectionStringAct")}
@@ -86,7 +87,7 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' Scrive ogni ingresso con il valore attuale (- se non valido).
+    ''' Writes each input with its current value (- when not valid).
     ''' </summary>
     Function Valori(out As IO.TextWriter) As Boolean
         Dim li As New cListaIngressi With {.ConnectionString = Imp("ConnectionStringConf"), .MaxIngressi = Val(Imp("MaxIngressi"))}
@@ -101,7 +102,7 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' La tabella allarmi dell'ingresso id, da mostrare; Nothing (e il motivo su out) se non c'è.
+    ''' The alarm table of input id, to be shown; Nothing (and the reason on out) when there is none.
     ''' </summary>
     Function CreaAllarmi(id As String, out As IO.TextWriter) As Form
         Dim c As New cConfCanali With {.ConnectionString = Imp("ConnectionStringConf"), .MaxIngressi = Val(Imp("MaxIngressi")),
