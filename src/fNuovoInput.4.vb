@@ -469,7 +469,7 @@ Partial Public Class fNuovoInput
             If Not mLang Is Nothing Then
                 frm.UpdateLanguage(mLang)
             End If
-            frm.NomeFile = mSaveDirectory & "\Immagini\" & MyIngr.Immagine
+            frm.NomeFile = IO.Path.Combine(mSaveDirectory, "Immagini", MyIngr.Immagine)
             frm.IDIngresso = MyIngr.ID
             ' CaricaImmagine is called after Show, on a window that is not modal, so this form
             ' stays usable while the preview is open.
@@ -509,7 +509,7 @@ Partial Public Class fNuovoInput
         If MyIngr.Procedura <> "" Then
             Try
                 ' Opens the document with the application Windows associates with its extension.
-                Process.Start(mSaveDirectory & "\Immagini\" & MyIngr.Procedura)
+                Process.Start(IO.Path.Combine(mSaveDirectory, "Immagini", MyIngr.Procedura))
             Catch Ex
                 MsgBox(mErr & Ex.Message, MsgBoxStyle.Exclamation, mMsgBoxCap)
             End Try
@@ -549,7 +549,7 @@ Partial Public Class fNuovoInput
         Dim Ex As Exception
         If MyIngr.Varie <> "" Then
             Try
-                Process.Start(mSaveDirectory & "\Immagini\" & MyIngr.Varie)
+                Process.Start(IO.Path.Combine(mSaveDirectory, "Immagini", MyIngr.Varie))
             Catch Ex
                 MsgBox(mErr & Ex.Message, MsgBoxStyle.Exclamation, mMsgBoxCap)
             End Try
