@@ -127,6 +127,8 @@ Friend Module Engine
     ' A value as its declared type gives it; when that fails (e.g. a date in another format), its text.
     Private Function Value(r As SqliteDataReader, i As Integer) As Object
         If r.IsDBNull(i) Then Return DBNull.Value
+        ' Date text is left to ToDate (DateFormats): SQLite's own reading takes it as yyyy-MM-dd.
+        If If(r.GetDataTypeName(i), "").ToLowerInvariant().StartsWith("date") Then Return r.GetString(i)
         Try
             Return r.GetValue(i)
         Catch ex As Exception
