@@ -38,7 +38,7 @@ Public Class CanaliTests
     End Sub
 
     <Fact>
-    Public Sub NuovoIngressoRifiutaIDVuotoEIPErratoPoiSiSalva()
+    Public Sub NuovoIngressoRifiutaIDVuotoEIPErratoSiCopiaESiSalva()
         Dim f As fConfCanali = Finestra()
         Esegui(Sub() Comando(f, "Nuovo"),
                Sub(d)
@@ -54,8 +54,17 @@ Public Class CanaliTests
                End Sub, Premi(DialogResult.OK), Premi(DialogResult.OK))
         Assert.Equal({"Il campo ID non può essere nullo", "Indirizzo IP non valido"}, Messaggi)
         Assert.Equal("PLC Uno", Griglia(f, "dgwConfCanali").Rows(0).Cells(6).Value)
+        ' The copy opens with the ID cleared and everything else kept.
+        Esegui(Sub() Comando(f, "Copia"), Sub(d)
+                                              Assert.Equal("", Trova(Of TextBox)(d, "tbId").Text)
+                                              Trova(Of TextBox)(d, "tbId").Text = "T2"
+                                              Clic(d, "OK_Button")
+                                          End Sub)
         Esegui(Sub() Comando(f, "Salva"))
-        Dim riga As DataRow = Db.Tabella("SELECT * FROM ConfCanali").Rows(0)
+        Dim righe As DataTable = Db.Tabella("SELECT * FROM ConfCanali order by CC_ID")
+        Assert.Equal("T2", righe.Rows(1)("CC_ID"))
+        Assert.Equal(40.0F, righe.Rows(1)("CC_Sp1"))
+        Dim riga As DataRow = righe.Rows(0)
         Assert.Equal("T1", riga("CC_ID"))
         Assert.Equal("PLC1", riga("CC_Dispositivo"))
         Assert.Equal("10.0.0.5", riga("CC_NodoIp"))
