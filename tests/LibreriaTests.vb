@@ -21,18 +21,6 @@ Public Class LibreriaTests
     End Sub
 
     ''' <summary>
-    ''' Seeds an input row: every column zero, False or empty, then the given column/value pairs.
-    ''' </summary>
-    Private Sub Ingresso(ByVal ParamArray campi() As Object)
-        Dim t As DataTable = Db.Tabella("SELECT * FROM ConfCanali")
-        Dim v() As Object = t.Columns.Cast(Of DataColumn).Select(Function(c) If(c.DataType Is GetType(String), CObj(""), Activator.CreateInstance(c.DataType))).ToArray
-        For i As Integer = 0 To campi.Length - 1 Step 2
-            v(t.Columns.IndexOf(CStr(campi(i)))) = campi(i + 1)
-        Next
-        Db.Tabella("INSERT INTO ConfCanali VALUES (" & String.Join(",", v.Select(Function(x, i) "@p" & i)) & ")", v)
-    End Sub
-
-    ''' <summary>
     ''' Each row as its values joined by "|".
     ''' </summary>
     Private Shared Function Righe(ByVal t As DataTable) As String()
@@ -159,8 +147,8 @@ Public Class LibreriaTests
     ''' </summary>
     <Fact>
     Public Sub ValoriConEtichetteEGruppi()
-        Ingresso("CC_ID", "T1", "CC_NomeIngresso", "Forno", "CC_UnitaMisura", "°C")
-        Ingresso("CC_ID", "T2", "CC_NomeIngresso", "Porta")
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_NomeIngresso", "Forno", "CC_UnitaMisura", "°C")
+        Db.Inserisci("ConfCanali", "CC_ID", "T2", "CC_NomeIngresso", "Porta")
         Db.Tabella("INSERT INTO RiepilogoIngressi VALUES ('T1', 21.5, 0, 0, NULL), ('T9', 1, 0, 0, NULL)")
         Db.Tabella("INSERT INTO Etichette VALUES ('T1', 'Freddo', 2, 5, 0, 0), ('T2', 'Aperta', 1, 1, 0, 0)")
         Db.Tabella("INSERT INTO Gruppi VALUES (1, 'Uno', 1), (2, 'Spento', 0)")
@@ -179,7 +167,7 @@ Public Class LibreriaTests
     <Fact>
     Public Sub AllarmiMostraLeQuattroSoglieELaRigaCom()
         Db.Tabella("INSERT INTO CriticitaAllarmi VALUES (0, 'Nulla', 0, 0, 0, 0, 0), (7, 'Grave', 0, 0, 0, 0, 0)")
-        Ingresso("CC_ID", "T1", "CC_Allarme1", 1, "CC_Sp1", 40, "CC_Ritardo1", 5, "CC_Criticita1", 7, "CC_Attivita11", 4, "CC_Uscita11", "U1",
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Allarme1", 1, "CC_Sp1", 40, "CC_Ritardo1", 5, "CC_Criticita1", 7, "CC_Attivita11", 4, "CC_Uscita11", "U1",
                  "CC_Allarme4", 4, "CC_Ritardo5", 30, "CC_Criticita5", 7, "CC_Attivita52", 3)
         Dim out As New StringWriter
         Assert.Null(Avvio.Avvio.CreaAllarmi("T9", out))
@@ -204,8 +192,8 @@ Public Class LibreriaTests
     <Fact>
     Public Sub MaxIngressiTagliaIlCaricoERifiutaIlNuovo()
         Avvio.Avvio.Impostazioni("MaxIngressi") = "1"
-        Ingresso("CC_ID", "T1", "CC_Dispositivo", "PLC1")
-        Ingresso("CC_ID", "T2", "CC_Dispositivo", "PLC1")
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Dispositivo", "PLC1")
+        Db.Inserisci("ConfCanali", "CC_ID", "T2", "CC_Dispositivo", "PLC1")
         Dim f As fConfCanali = CType(Avvio.Avvio.CreaFinestra("canali"), fConfCanali)
         Esegui(Sub() Comando(f, "Nuovo"), Premi(DialogResult.OK))
         Assert.Equal({"Il numero massimo di ingressi è 1. Impossibile configurare un nuovo ingresso. "}, Messaggi)
@@ -221,9 +209,9 @@ Public Class LibreriaTests
         Avvio.Avvio.Impostazioni("BloccoIndirizzi") = "True"
         Avvio.Avvio.Impostazioni("BloccoDispositivi") = "True"
         Avvio.Avvio.Impostazioni("UnicoDispositivo") = "PLC1"
-        Ingresso("CC_ID", "T1", "CC_Dispositivo", "PLC1", "CC_NodoIp", "10.0.0.1")
-        Ingresso("CC_ID", "T2", "CC_Dispositivo", "PLC2", "CC_NodoIp", "10.0.0.2")
-        Ingresso("CC_ID", "T3", "CC_Dispositivo", "PLC1", "CC_NodoIp", "10.0.0.3")
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Dispositivo", "PLC1", "CC_NodoIp", "10.0.0.1")
+        Db.Inserisci("ConfCanali", "CC_ID", "T2", "CC_Dispositivo", "PLC2", "CC_NodoIp", "10.0.0.2")
+        Db.Inserisci("ConfCanali", "CC_ID", "T3", "CC_Dispositivo", "PLC1", "CC_NodoIp", "10.0.0.3")
         Dim f As fConfCanali = CType(Avvio.Avvio.CreaFinestra("canali"), fConfCanali)
         Assert.Equal({"T1|10.0.0.1", "T3|10.0.0.1"}, Righe(Trova(Of DataGridView)(f, "dgwConfCanali"), 0, 12))
         Esegui(AddressOf f.Close)

@@ -14,26 +14,13 @@ Public Class UsciteTrendTests
     End Sub
 
     ''' <summary>
-    ''' Inserts a row into tabella: each column "" or 0, but for the given name, value pairs.
-    ''' </summary>
-    Private Sub Riga(ByVal tabella As String, ByVal ParamArray coppie() As Object)
-        Dim colonne = Db.Tabella("SELECT * FROM " & tabella & " WHERE 1=0").Columns.Cast(Of DataColumn).ToList
-        Dim valori = colonne.Select(Function(c) If(c.DataType Is GetType(String), CObj(""), CObj(0))).ToArray
-        For i As Integer = 0 To coppie.Length - 1 Step 2
-            Dim nome As String = CStr(coppie(i))
-            valori(colonne.FindIndex(Function(c) c.ColumnName = nome)) = coppie(i + 1)
-        Next
-        Db.Tabella("insert into " & tabella & " values (" & String.Join(",", colonne.Select(Function(c, i) "@p" & i)) & ")", valori)
-    End Sub
-
-    ''' <summary>
     ''' Active groups 1 and 2; input T1 in group 1, T2 in group 2.
     ''' </summary>
     Private Sub DueGruppi()
         For g As Short = 1 To 2
-            Riga("Gruppi", "GR_ID", g, "GR_Attivo", True)
-            Riga("ConfCanali", "CC_ID", "T" & g)
-            Riga("CanaliGruppi", "CG_Canale", "T" & g, "CG_Gruppo", g)
+            Db.Inserisci("Gruppi", "GR_ID", g, "GR_Attivo", True)
+            Db.Inserisci("ConfCanali", "CC_ID", "T" & g)
+            Db.Inserisci("CanaliGruppi", "CG_Canale", "T" & g, "CG_Gruppo", g)
         Next
     End Sub
 
@@ -96,9 +83,9 @@ Public Class UsciteTrendTests
     ''' </summary>
     <Fact>
     Public Sub BlocchiDiIndirizziEDispositiviAgisconoSulleUscite()
-        Riga("ConfUscite", "CU_ID", "A", "CU_Dispositivo", "PLC1", "CU_NodoIp", "10.0.0.1")
-        Riga("ConfUscite", "CU_ID", "B", "CU_Dispositivo", "PLC1", "CU_NodoIp", "10.0.0.2")
-        Riga("ConfUscite", "CU_ID", "C", "CU_Dispositivo", "PLC2", "CU_NodoIp", "10.0.0.3")
+        Db.Inserisci("ConfUscite", "CU_ID", "A", "CU_Dispositivo", "PLC1", "CU_NodoIp", "10.0.0.1")
+        Db.Inserisci("ConfUscite", "CU_ID", "B", "CU_Dispositivo", "PLC1", "CU_NodoIp", "10.0.0.2")
+        Db.Inserisci("ConfUscite", "CU_ID", "C", "CU_Dispositivo", "PLC2", "CU_NodoIp", "10.0.0.3")
         Avvio.Avvio.Impostazioni("BloccoIndirizzi") = "True"
         Avvio.Avvio.Impostazioni("BloccoDispositivi") = "True"
         Avvio.Avvio.Impostazioni("UnicoDispositivo") = "PLC1"
@@ -114,7 +101,7 @@ Public Class UsciteTrendTests
     <Fact>
     Public Sub MaxUsciteRifiutaUnaNuovaUscitaOltreIlLimite()
         For Each id As String In {"A", "B", "C"}
-            Riga("ConfUscite", "CU_ID", id, "CU_Dispositivo", "PLC1")
+            Db.Inserisci("ConfUscite", "CU_ID", id, "CU_Dispositivo", "PLC1")
         Next
         Avvio.Avvio.Impostazioni("MaxUscite") = "2"
         Dim f = Avvio.Avvio.CreaFinestra("uscite")
@@ -136,7 +123,7 @@ Public Class UsciteTrendTests
     ''' </summary>
     <Fact>
     Public Sub PaginaNuovaCopiataModificataESalvata()
-        Riga("ConfCanali", "CC_ID", "T1", "CC_Allarme2", cIngresso.TIPO_ALLARME.TALL_L, "CC_Sp2", 7)
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Allarme2", cIngresso.TIPO_ALLARME.TALL_L, "CC_Sp2", 7)
         Dim f = Avvio.Avvio.CreaFinestra("trend")
         Dim g As DataGridView = Griglia(f)
         Dim etichetta As String = "", zoom As Object = Nothing
@@ -179,9 +166,9 @@ Public Class UsciteTrendTests
     <Fact>
     Public Sub PaginaConIngressiDiUnAltroGruppoNonSiElimina()
         DueGruppi()
-        Riga("ConfVisualizza", "CV_Descrizione", "A", "CV_Ingresso1", "T1", "CV_Ingresso2", "T2")
-        Riga("ConfVisualizza", "CV_Descrizione", "B", "CV_Ingresso1", "T2")
-        Riga("ConfVisualizza", "CV_Descrizione", "C", "CV_Ingresso1", "T1")
+        Db.Inserisci("ConfVisualizza", "CV_Descrizione", "A", "CV_Ingresso1", "T1", "CV_Ingresso2", "T2")
+        Db.Inserisci("ConfVisualizza", "CV_Descrizione", "B", "CV_Ingresso1", "T2")
+        Db.Inserisci("ConfVisualizza", "CV_Descrizione", "C", "CV_Ingresso1", "T1")
         Dim f = Avvio.Avvio.CreaFinestra("trend")
         Dim g As DataGridView = Griglia(f)
         Assert.NotEqual(Color.LightGray, g.Rows(0).Cells(0).Style.BackColor)
@@ -206,9 +193,9 @@ Public Class UsciteTrendTests
     ''' </summary>
     <Fact>
     Public Sub LaGrigliaMostraIlTipoDellAllarmeDiOgniSlot()
-        Riga("ConfCanali", "CC_ID", "T1", "CC_Allarme1", 1, "CC_Allarme2", 2, "CC_Allarme3", 3, "CC_Allarme4", 4)
+        Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Allarme1", 1, "CC_Allarme2", 2, "CC_Allarme3", 3, "CC_Allarme4", 4)
         Dim indici() As Integer = {0, 2, 4, 1}
-        Riga("ConfVisualizza", "CV_Descrizione", "P",
+        Db.Inserisci("ConfVisualizza", "CV_Descrizione", "P",
              "CV_Allarme1Ing", "T1", "CV_Allarme1Index", indici(0), "CV_Allarme2Ing", "T1", "CV_Allarme2Index", indici(1),
              "CV_Allarme3Ing", "T1", "CV_Allarme3Index", indici(2), "CV_Allarme4Ing", "T1", "CV_Allarme4Index", indici(3))
         Dim f = Avvio.Avvio.CreaFinestra("trend")
