@@ -179,7 +179,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
 #End Region
 
 #Region " Nuovo, Modifica, Copia, Elimina "
-    Private Function ApriDialogo(ByVal MyCollObj As T, ByVal fNI As F, ByVal iNuovo As Boolean) As Boolean
+    Private Function ApriDialogo(ByVal fNI As F, ByVal iNuovo As Boolean) As Boolean
         If Not mLang Is Nothing Then fNI.UpdateLanguage(mLang)
         Return fNI.MyShowDialog(iNuovo) = DialogResult.OK
     End Function
@@ -195,7 +195,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Dim fNI As New F
         fNI.CustomObj = New T
         CustomNuovo(fNI.CustomObj, fNI)
-        If ApriDialogo(fNI.CustomObj, fNI, True) Then Aggiungi(fNI.CustomObj)
+        If ApriDialogo(fNI, True) Then Aggiungi(fNI.CustomObj)
     End Sub
 
     ''' <summary>
@@ -208,7 +208,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Dim fNI As New F
         fNI.CustomObj = CType(orig.Clone, T)
         If Not CustomModifica(fNI.CustomObj, fNI) Then Exit Sub
-        If ApriDialogo(fNI.CustomObj, fNI, False) Then
+        If ApriDialogo(fNI, False) Then
             MyTableColl.Tipi.Remove(orig.Key)
             If Not fNI.CustomObj.Key.Equals(orig.Key) Then
                 CustomHeaderIdCambiato(orig)
@@ -224,7 +224,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Dim fNI As New F
         fNI.CustomObj = CType(orig.Clone, T)
         CustomCopia(fNI.CustomObj, fNI)
-        If ApriDialogo(fNI.CustomObj, fNI, True) Then Aggiungi(fNI.CustomObj)
+        If ApriDialogo(fNI, True) Then Aggiungi(fNI.CustomObj)
     End Sub
 
     Public Overridable Sub Elimina(ByVal e As EventArgs)
