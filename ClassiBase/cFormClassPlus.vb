@@ -26,6 +26,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
     Protected mSalvare As String = "Salvare le modifiche?"
     Protected mApplicare As String = "Applicare la configurazione salvata?"
     Protected mPronto As String = "Pronto"
+    Protected mIdEsistente As String = "Esiste già un altro elemento con questo ID."
 
     Public Sub New()
     End Sub
@@ -184,6 +185,16 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Return fNI.MyShowDialog(iNuovo) = DialogResult.OK
     End Function
 
+    ''' <summary>
+    ''' True, and the user told, when an item other than orig holds the key of MyCollObj.
+    ''' </summary>
+    Private Function ChiaveOccupata(ByVal MyCollObj As T, ByVal orig As T) As Boolean
+        If Not MyTableColl.Tipi.Contains(MyCollObj.Key) Then Return False
+        If orig IsNot Nothing AndAlso MyCollObj.Key.Equals(orig.Key) Then Return False
+        MsgBox(mIdEsistente, MsgBoxStyle.Exclamation, mMsgBoxCap)
+        Return True
+    End Function
+
     Private Sub Aggiungi(ByVal MyCollObj As T)
         MyTableColl.Inserisci(MyCollObj)
         mChiaveScelta = MyCollObj.Key.ToString
@@ -195,12 +206,13 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Dim fNI As New F
         fNI.CustomObj = New T
         CustomNuovo(fNI.CustomObj, fNI)
-        If ApriDialogo(fNI, True) Then Aggiungi(fNI.CustomObj)
+        If ApriDialogo(fNI, True) AndAlso Not ChiaveOccupata(fNI.CustomObj, Nothing) Then Aggiungi(fNI.CustomObj)
     End Sub
 
     ''' <summary>
     ''' The dialog edits a copy, which takes the place of the original on OK. A changed key runs
-    ''' CustomHeaderIdCambiato with the original, then CustomFooterIdCambiato with the copy.
+    ''' CustomHeaderIdCambiato with the original, then CustomFooterIdCambiato with the copy. A key
+    ''' that another item holds changes nothing.
     ''' </summary>
     Public Overridable Sub Modifica(ByVal e As EventArgs)
         Dim orig As T = Selezionato()
@@ -208,7 +220,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Dim fNI As New F
         fNI.CustomObj = CType(orig.Clone, T)
         If Not CustomModifica(fNI.CustomObj, fNI) Then Exit Sub
-        If ApriDialogo(fNI, False) Then
+        If ApriDialogo(fNI, False) AndAlso Not ChiaveOccupata(fNI.CustomObj, orig) Then
             MyTableColl.Tipi.Remove(orig.Key)
             If Not fNI.CustomObj.Key.Equals(orig.Key) Then
                 CustomHeaderIdCambiato(orig)
@@ -224,7 +236,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
         Dim fNI As New F
         fNI.CustomObj = CType(orig.Clone, T)
         CustomCopia(fNI.CustomObj, fNI)
-        If ApriDialogo(fNI, True) Then Aggiungi(fNI.CustomObj)
+        If ApriDialogo(fNI, True) AndAlso Not ChiaveOccupata(fNI.CustomObj, Nothing) Then Aggiungi(fNI.CustomObj)
     End Sub
 
     Public Overridable Sub Elimina(ByVal e As EventArgs)
@@ -277,6 +289,7 @@ Public MustInherit Class cFormClassPlus(Of T As {IMyCollObj(Of K), New}, C As {c
             mSalvare = Lang.CercaVoce("Salvare", mSalvare)
             mApplicare = Lang.CercaVoce("Applicare", mApplicare)
             mPronto = Lang.CercaVoce("Pronto", mPronto)
+            mIdEsistente = Lang.CercaVoce("IdEsistente", mIdEsistente)
         End If
     End Sub
 End Class

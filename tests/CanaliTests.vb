@@ -86,8 +86,13 @@ Public Class CanaliTests
         Return f
     End Function
 
+    ''' <summary>
+    ''' A rename to a free ID queues the history rename; one onto another input's ID is refused with
+    ''' a message and changes nothing.
+    ''' </summary>
     <Fact>
     Public Sub RinominareUnIngressoAccodaLaModificaDegliStorici()
+        Db.Inserisci("ConfCanali", "CC_ID", "T9", "CC_Dispositivo", "PLC1", "CC_TempoCampionamento", 30, "CC_TempoDownload", 30)
         Dim f As fConfCanali = FinestraConT1()
         Esegui(Sub() Comando(f, "Modifica"), Sub(d)
                                                  Trova(Of TextBox)(d, "tbId").Text = "T2"
@@ -97,8 +102,16 @@ Public Class CanaliTests
         Assert.Equal({"Modificare gli storici dell'ingresso T1 in quelli dell'ingresso T2?"}, Messaggi)
         Dim az As DataRow = Db.Tabella("SELECT * FROM GestioneDB").Rows(0)
         Assert.Equal({"T1", "T2", "0"}, {az("GD_IDIngresso"), az("GD_IDIngressoCambia"), az("GD_Azione").ToString})
-        Assert.Equal("T2", Db.Tabella("SELECT CC_ID FROM ConfCanali").Rows(0)(0))
-        Esegui(AddressOf f.Close)
+        Assert.Equal("T2", Db.Tabella("SELECT CC_ID FROM ConfCanali ORDER BY CC_ID").Rows(0)(0))
+        Esegui(Sub() Comando(f, "Modifica"), Sub(d)
+                                                 Trova(Of TextBox)(d, "tbId").Text = "T9"
+                                                 Clic(d, "OK_Button")
+                                             End Sub)
+        Assert.Equal({"Esiste già un altro elemento con questo ID."}, Messaggi)
+        Assert.Equal({"T2", "T9"}, Griglia(f, "dgwConfCanali").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Esegui(AddressOf f.Close, Premi(DialogResult.No))
+        Assert.Equal({"Applicare la configurazione salvata?"}, Messaggi)
+        Assert.Equal(1, Db.Tabella("SELECT * FROM GestioneDB").Rows.Count)
     End Sub
 
     <Fact>
