@@ -87,7 +87,7 @@ Public Module Avvio
     End Function
 
     ''' <summary>
-    ''' Writes each input with its current value (- when not valid).
+    ''' Writes each input with its current value (- when not valid) and the names of its labels.
     ''' </summary>
     Function Valori(out As IO.TextWriter) As Boolean
         Dim li As New cListaIngressi With {.ConnectionString = Imp("ConnectionStringConf"), .MaxIngressi = Val(Imp("MaxIngressi"))}
@@ -96,7 +96,8 @@ Public Module Avvio
             Return False
         End If
         For Each i As cMainIngresso In li.Tipi.Values
-            out.WriteLine(i.ID & vbTab & i.Descrizione & vbTab & If(i.Valido, i.AnalogValue & " " & i.UM, "-"))
+            Dim etichette = String.Join(", ", i.ListaEtichette.Tipi.Values.Cast(Of cCustomLabel).Select(Function(e) e.Nome))
+            out.WriteLine(i.ID & vbTab & i.Descrizione & vbTab & If(i.Valido, i.AnalogValue & " " & i.UM, "-") & If(etichette = "", "", vbTab & etichette))
         Next
         Return True
     End Function

@@ -155,7 +155,7 @@ Public Class LibreriaTests
         Db.Tabella("INSERT INTO CanaliGruppi VALUES ('T1', 1), ('T1', 2)")
         Dim out As New StringWriter
         Assert.True(Avvio.Avvio.Valori(out), out.ToString)
-        Assert.Equal({"T1" & vbTab & "Forno" & vbTab & 21.5F & " °C", "T2" & vbTab & "Porta" & vbTab & "-"},
+        Assert.Equal({"T1" & vbTab & "Forno" & vbTab & 21.5F & " °C" & vbTab & "Freddo", "T2" & vbTab & "Porta" & vbTab & "-" & vbTab & "Aperta"},
                      out.ToString.Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
         Dim li As New cListaIngressi With {.ConnectionString = Db.Conf}
         Assert.True(li.CaricaDati(), li.ExMessage)
