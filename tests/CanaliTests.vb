@@ -11,25 +11,21 @@ Public Class CanaliTests
         Db.Dispose()
     End Sub
 
-    Private Function Finestra() As fConfCanali
+    Friend Shared Function Finestra() As fConfCanali
         Return CType(Avvio.Avvio.CreaFinestra("canali"), fConfCanali)
-    End Function
-
-    Private Shared Function Griglia(ByVal f As Form, ByVal nome As String) As DataGridView
-        Return CType(f.Controls.Find(nome, True)(0), DataGridView)
     End Function
 
     <Fact>
     Public Sub SenzaLivelliMostraITreLivelliPredefiniti()
         Dim f As fConfCanali = Finestra()
-        Assert.Equal(3, Griglia(f, "dgwCrit").Rows.Count)
-        Assert.Equal(0, Griglia(f, "dgwConfCanali").Rows.Count)
+        Assert.Equal(3, Trova(Of DataGridView)(f, "dgwCrit").Rows.Count)
+        Assert.Equal(0, Trova(Of DataGridView)(f, "dgwConfCanali").Rows.Count)
         Esegui(AddressOf f.Close)
     End Sub
     ''' <summary>
     ''' Fills the input dialog for an input ID of the kind tipo on device PLC Uno over Ethernet.
     ''' </summary>
-    Private Shared Sub Compila(ByVal d As Control, ByVal id As String, ByVal tipo As Integer, ByVal ip As String)
+    Friend Shared Sub Compila(ByVal d As Control, ByVal id As String, ByVal tipo As Integer, ByVal ip As String)
         Trova(Of TextBox)(d, "tbId").Text = id
         Trova(Of ComboBox)(d, "cbTipoIngresso").SelectedIndex = tipo
         Trova(Of ComboBox)(d, "cbSonda").SelectedItem = "PLC Uno"
@@ -53,7 +49,7 @@ Public Class CanaliTests
                    Clic(d, "OK_Button")
                End Sub, Premi(DialogResult.OK), Premi(DialogResult.OK))
         Assert.Equal({"Il campo ID non può essere nullo", "Indirizzo IP non valido"}, Messaggi)
-        Assert.Equal("PLC Uno", Griglia(f, "dgwConfCanali").Rows(0).Cells(6).Value)
+        Assert.Equal("PLC Uno", Trova(Of DataGridView)(f, "dgwConfCanali").Rows(0).Cells(6).Value)
         ' The copy opens with the ID cleared and everything else kept.
         Esegui(Sub() Comando(f, "Copia"), Sub(d)
                                               Assert.Equal("", Trova(Of TextBox)(d, "tbId").Text)
@@ -82,7 +78,7 @@ Public Class CanaliTests
         Db.Inserisci("ConfCanali", "CC_ID", "T1", "CC_Dispositivo", "PLC1", "CC_TipoCom", 2, "CC_NodoIp", "10.0.0.5",
                      "CC_Porta", 502, "CC_TempoCampionamento", 30, "CC_TempoDownload", 30)
         Dim f As fConfCanali = Finestra()
-        Griglia(f, "dgwConfCanali").CurrentCell = Griglia(f, "dgwConfCanali").Rows(0).Cells(0)
+        Trova(Of DataGridView)(f, "dgwConfCanali").CurrentCell = Trova(Of DataGridView)(f, "dgwConfCanali").Rows(0).Cells(0)
         Return f
     End Function
 
@@ -108,7 +104,7 @@ Public Class CanaliTests
                                                  Clic(d, "OK_Button")
                                              End Sub)
         Assert.Equal({"Esiste già un altro elemento con questo ID."}, Messaggi)
-        Assert.Equal({"T2", "T9"}, Griglia(f, "dgwConfCanali").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.Equal({"T2", "T9"}, Trova(Of DataGridView)(f, "dgwConfCanali").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
         Esegui(AddressOf f.Close, Premi(DialogResult.No))
         Assert.Equal({"Applicare la configurazione salvata?"}, Messaggi)
         Assert.Equal(1, Db.Tabella("SELECT * FROM GestioneDB").Rows.Count)
@@ -118,7 +114,7 @@ Public Class CanaliTests
     Public Sub EliminareUnIngressoAccodaLaCancellazioneSoloSeConfermata()
         Dim f As fConfCanali = FinestraConT1()
         Esegui(Sub() Comando(f, "Elimina"), Premi(DialogResult.Yes))
-        Assert.Equal(0, Griglia(f, "dgwConfCanali").Rows.Count)
+        Assert.Equal(0, Trova(Of DataGridView)(f, "dgwConfCanali").Rows.Count)
         Esegui(Sub() Comando(f, "Salva"), Premi(DialogResult.Yes))
         Dim az As DataRow = Db.Tabella("SELECT * FROM GestioneDB").Rows(0)
         Assert.Equal({"T1", "1"}, {az("GD_IDIngresso"), az("GD_Azione").ToString})
@@ -167,7 +163,7 @@ Public Class CanaliTests
         Try
             Esegui(Sub() Avvio.Avvio.Main({"canali"}),
                    Sub(w)
-                       Griglia(w, "dgwConfCanali").CurrentCell = Griglia(w, "dgwConfCanali").Rows(0).Cells(0)
+                       Trova(Of DataGridView)(w, "dgwConfCanali").CurrentCell = Trova(Of DataGridView)(w, "dgwConfCanali").Rows(0).Cells(0)
                        Comando(w, "Elimina")
                        w.Close()
                    End Sub, Premi(DialogResult.Yes), Premi(DialogResult.Yes), Premi(DialogResult.Yes), Premi(DialogResult.Yes))
@@ -190,7 +186,7 @@ Public Class CanaliTests
                                        "[fCollPlus]", "Nuovo=New", "[fNuovoInput]", "IDNullo=The ID is empty"})
         Avvio.Avvio.Impostazioni("FileLingua") = lingua
         Dim f As fConfCanali = Finestra()
-        Dim colonne As DataGridViewColumnCollection = Griglia(f, "dgwConfCanali").Columns
+        Dim colonne As DataGridViewColumnCollection = Trova(Of DataGridView)(f, "dgwConfCanali").Columns
         Assert.Equal({"Inputs", "Identifier", "Nome"}, {f.Text, colonne(0).HeaderText, colonne(1).HeaderText})
         Esegui(Sub() Comando(f, "New"), Sub(d)
                                             Clic(d, "OK_Button")

@@ -18,20 +18,6 @@ Public Class DialoghiIngressoTests
         Db.Dispose()
     End Sub
 
-    Private Function Finestra() As fConfCanali
-        Return CType(Avvio.Avvio.CreaFinestra("canali"), fConfCanali)
-    End Function
-
-    ''' <summary>
-    ''' Fills the input dialog for an input ID of the kind tipo on PLC Uno over Ethernet.
-    ''' </summary>
-    Private Shared Sub Compila(ByVal d As Control, ByVal id As String, ByVal tipo As Integer)
-        Trova(Of TextBox)(d, "tbId").Text = id
-        Trova(Of ComboBox)(d, "cbTipoIngresso").SelectedIndex = tipo
-        Trova(Of ComboBox)(d, "cbCom").SelectedIndex = 2
-        Trova(Of TextBox)(d, "tbNodoIp").Text = "10.0.0.5"
-    End Sub
-
     ''' <summary>
     ''' The answer to the (mono) open-file dialog: types the path as the file name and opens it.
     ''' </summary>
@@ -66,10 +52,10 @@ Public Class DialoghiIngressoTests
         File.WriteAllText(Path.Combine(Db.Cartella, "proc.txt"), "procedura")
         File.WriteAllText(Path.Combine(Db.Cartella, "varie.txt"), "varie")
         Dim anteprima As Size
-        Dim f As fConfCanali = Finestra()
+        Dim f As fConfCanali = CanaliTests.Finestra()
         Esegui(Sub() Comando(f, "Nuovo"),
                Sub(d)
-                   Compila(d, "T1", 0)
+                   CanaliTests.Compila(d, "T1", 0, "10.0.0.5")
                    Allega(d, "bImmagine")
                    Allega(d, "bProc")
                    Allega(d, "bVarie")
@@ -100,14 +86,14 @@ Public Class DialoghiIngressoTests
     ''' </summary>
     <Fact>
     Public Sub FormulaCostruitaConFormulaDlg()
-        Dim f As fConfCanali = Finestra()
+        Dim f As fConfCanali = CanaliTests.Finestra()
         Esegui(Sub() Comando(f, "Nuovo"), Sub(d)
-                                              Compila(d, "T1", 0)
+                                              CanaliTests.Compila(d, "T1", 0, "10.0.0.5")
                                               Clic(d, "OK_Button")
                                           End Sub)
         Esegui(Sub() Comando(f, "Nuovo"),
                Sub(d)
-                   Compila(d, "F1", 2)
+                   CanaliTests.Compila(d, "F1", 2, "10.0.0.5")
                    GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
                        Trova(Of TextBox)(d, "tbFormula"), {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
                    Clic(d, "OK_Button")
@@ -133,10 +119,10 @@ Public Class DialoghiIngressoTests
     Public Sub ImpostazioniAvanzateSalvate()
         Avvio.Avvio.Impostazioni("AbilitaManutenzione") = "True"
         Db.Tabella("insert into Gruppi values (1, 'Forni', 1), (2, 'Presse', 1)")
-        Dim f As fConfCanali = Finestra()
+        Dim f As fConfCanali = CanaliTests.Finestra()
         Esegui(Sub() Comando(f, "Nuovo"),
                Sub(d)
-                   Compila(d, "S1", 0)
+                   CanaliTests.Compila(d, "S1", 0, "10.0.0.5")
                    Trova(Of ComboBox)(d, "cbCom").SelectedIndex = 0
                    ' The OS fills the port list (/dev/ttyS0 here, which the dialog cannot read as a
                    ' port number); a Windows port name stands in.
@@ -187,7 +173,7 @@ Public Class DialoghiIngressoTests
     ''' </summary>
     <Fact>
     Public Sub LivelloDiCriticitaModificato()
-        Dim f As fConfCanali = Finestra()
+        Dim f As fConfCanali = CanaliTests.Finestra()
         Trova(Of TabControl)(f, "TabControl1").SelectedIndex = 1
         Dim griglia As DataGridView = Trova(Of DataGridView)(f, "dgwCrit")
         griglia.CurrentCell = griglia.Rows(1).Cells(0)
