@@ -111,7 +111,7 @@ Friend Module Engine
                         While r.Read()
                             Dim row(r.FieldCount - 1) As Object
                             For i = 0 To row.Length - 1
-                                row(i) = Value(r, i)
+                                row(i) = Value(r, i, rs.Decl(i))
                             Next
                             rs.Rows.Add(row)
                         End While
@@ -124,11 +124,11 @@ Friend Module Engine
         Return res
     End Function
 
-    ' A value as its declared type gives it; when that fails (e.g. a date in another format), its text.
-    Private Function Value(r As SqliteDataReader, i As Integer) As Object
+    ' A value as its declared type (decl) gives it; when that fails (e.g. a date in another format), its text.
+    Private Function Value(r As SqliteDataReader, i As Integer, decl As String) As Object
         If r.IsDBNull(i) Then Return DBNull.Value
         ' Date text is left to ToDate (DateFormats): SQLite's own reading takes it as yyyy-MM-dd.
-        If If(r.GetDataTypeName(i), "").ToLowerInvariant().StartsWith("date") Then Return r.GetString(i)
+        If decl.ToLowerInvariant().StartsWith("date") Then Return r.GetString(i)
         Try
             Return r.GetValue(i)
         Catch ex As Exception
