@@ -284,6 +284,8 @@ Public Class cListaDispositivi
             LeggiFileXml = False
             mExMessage = myErr.Message
 
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
 
     End Function

@@ -55,6 +55,8 @@ Public Class cGestisciDB
         Dim MyComm As SqlClient.SqlCommand
         Dim MyTrans As SqlClient.SqlTransaction
         Dim MyStrFatto As String = ""
+        ' Actions whose step on the data database failed: they stay queued, untouched here too.
+        Dim Falliti As New List(Of cAZDB)
 
         Dim MyRet As Boolean = True
 
@@ -120,6 +122,7 @@ Public Class cGestisciDB
                         MyRet = False
                         Cursor.Current = Cursors.Default
                         MyTrans.Rollback()
+                        Falliti.Add(p)
                     End Try
                 Next
             End Using
@@ -136,6 +139,7 @@ Public Class cGestisciDB
                 End Try
 
                 For Each p As cAZDB In mTipi.Values
+                    If Falliti.Contains(p) Then Continue For
                     MyTrans = MyConn.BeginTransaction
                     Try
 
@@ -277,10 +281,24 @@ Public Class cGestisciDB
                                 MyComm.Transaction = MyTrans
                                 MyComm.ExecuteNonQuery()
 
-                                MySQL = "update ConfCanali set CC_Formula=replace(CC_Formula,'" & p.IDIngresso.Replace("'", "''") & "','" & p.IDIngressoCambia.Replace("'", "''") & "')"
+                                ' Only whole IDs in the formulas are renamed: T1 becomes T2 in "T1*2", not
+                                ' in "T10".
+                                MySQL = "select CC_ID, CC_Formula from ConfCanali"
                                 MyComm = New SqlClient.SqlCommand(MySQL, MyConn)
                                 MyComm.Transaction = MyTrans
-                                MyComm.ExecuteNonQuery()
+                                Dim Formule As New DataTable
+                                Dim MyAdapter As New SqlClient.SqlDataAdapter(MyComm)
+                                MyAdapter.Fill(Formule)
+                                For Each r As DataRow In Formule.Rows
+                                    Dim Formula As String = System.Text.RegularExpressions.Regex.Replace(r("CC_Formula").ToString, "(?<!\w)" & System.Text.RegularExpressions.Regex.Escape(p.IDIngresso) & "(?!\w)", Function(m) p.IDIngressoCambia, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                                    If Formula <> r("CC_Formula").ToString Then
+                                        MyComm = New SqlClient.SqlCommand("update ConfCanali set CC_Formula=@Formula where CC_ID=@ID", MyConn)
+                                        MyComm.Transaction = MyTrans
+                                        MyComm.Parameters.AddWithValue("@Formula", Formula)
+                                        MyComm.Parameters.AddWithValue("@ID", r("CC_ID"))
+                                        MyComm.ExecuteNonQuery()
+                                    End If
+                                Next
 
                                 AggiornaForm(Fatto, MyMax, MyStrFatto)
                                 System.Threading.Thread.Sleep(50)

@@ -59,7 +59,7 @@ Public Class LibreriaTests
         Db.Tabella("INSERT INTO GestioneDB (GD_IDIngresso, GD_Azione) VALUES ('T3', 1)")
         Db.TabellaSu(Db.Act, "INSERT INTO Blocchi (NumBlocco, IDCanale) VALUES (1, 'T1'), (2, 'T3'), (3, 'T4')")
         Db.TabellaSu(Db.Act, "INSERT INTO Misure (NumBlocco, Valore) VALUES (1, 1), (2, 2), (2, 3), (3, 4)")
-        Db.Tabella("INSERT INTO ConfCanali (CC_ID, CC_Sorgente, CC_Formula, CC_Uscita11) VALUES ('X', 'T1', 'T1*2', 'T1')")
+        Db.Tabella("INSERT INTO ConfCanali (CC_ID, CC_Sorgente, CC_Formula, CC_Uscita11) VALUES ('X', 'T1', 'T1*2+T10', 'T1')")
         Db.Tabella("INSERT INTO RiepilogoIngressi (RI_ID) VALUES ('T1'), ('T3'), ('T4')")
         Db.Tabella("INSERT INTO StoricoAllarmi VALUES ('T1'), ('T3')")
         Db.Tabella("INSERT INTO ConfVisualizza (CV_Descrizione, CV_Ingresso1, CV_Ingresso2) VALUES ('P', 'T3', 'T1')")
@@ -70,7 +70,7 @@ Public Class LibreriaTests
         Assert.Equal("Azioni applicate: 2", out.ToString.Trim)
         Assert.Equal({"1|T2", "3|T4"}, Righe(Db.TabellaSu(Db.Act, "SELECT NumBlocco, IDCanale FROM Blocchi ORDER BY NumBlocco")))
         Assert.Equal({"1", "3"}, Righe(Db.TabellaSu(Db.Act, "SELECT NumBlocco FROM Misure ORDER BY NumBlocco")))
-        Assert.Equal({"T2|T2*2|T2"}, Righe(Db.Tabella("SELECT CC_Sorgente, CC_Formula, CC_Uscita11 FROM ConfCanali")))
+        Assert.Equal({"T2|T2*2+T10|T2"}, Righe(Db.Tabella("SELECT CC_Sorgente, CC_Formula, CC_Uscita11 FROM ConfCanali")))
         Assert.Equal({"T2", "T4"}, Righe(Db.Tabella("SELECT RI_ID FROM RiepilogoIngressi ORDER BY RI_ID")))
         Assert.Equal({"T2"}, Righe(Db.Tabella("SELECT SA_IDIngresso FROM StoricoAllarmi")))
         Assert.Equal({gNessuno & "|T2"}, Righe(Db.Tabella("SELECT CV_Ingresso1, CV_Ingresso2 FROM ConfVisualizza")))
@@ -92,6 +92,20 @@ Public Class LibreriaTests
         Assert.False(Avvio.Avvio.Storici(out))
         Assert.Matches("^Errore: .+", out.ToString.Trim)
         Assert.Equal({"T1"}, Righe(Db.Tabella("SELECT SA_IDIngresso FROM StoricoAllarmi")))
+        Assert.Single(Db.Tabella("SELECT * FROM GestioneDB").Rows)
+    End Sub
+
+    ''' <summary>
+    ''' An action whose step on the data database fails is not applied to the configuration
+    ''' either and stays queued.
+    ''' </summary>
+    <Fact>
+    Public Sub StoriciFallitiNeiDatiRestanoInCoda()
+        Db.Tabella("INSERT INTO GestioneDB (GD_IDIngresso, GD_Azione) VALUES ('T3', 1)")
+        Db.Tabella("INSERT INTO StoricoAllarmi VALUES ('T3')")
+        Db.TabellaSu(Db.Act, "DROP TABLE Misure")
+        Assert.False(Avvio.Avvio.Storici(New StringWriter))
+        Assert.Equal({"T3"}, Righe(Db.Tabella("SELECT SA_IDIngresso FROM StoricoAllarmi")))
         Assert.Single(Db.Tabella("SELECT * FROM GestioneDB").Rows)
     End Sub
 
@@ -123,6 +137,8 @@ Public Class LibreriaTests
             "</Device><Device name=""Doppio"" ID=""PLC3""/></Drivers>")
         Dim l As New cListaDispositivi With {.Path = Db.Dispositivi}
         Assert.True(l.CaricaDatiXML(), l.ExMessage)
+        ' Each file is closed once read.
+        File.Open(Path.Combine(Db.Dispositivi, "altro.xml"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
         Assert.Equal({"PLC1", "PLC2", "PLC3"}, l.Tipi.Cast(Of cDispositivo).Select(Function(d) d.ID).OrderBy(Function(x) x))
         Dim t As cDispositivo = CType(l.Tipi("PLC3"), cDispositivo)
         Assert.Equal("Terzo|" & Path.Combine(Db.Dispositivi, "altro.dll"), t.Nome & "|" & t.Driver)
