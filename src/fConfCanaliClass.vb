@@ -226,7 +226,8 @@ Public Class fConfCanaliClass
                 Case DialogResult.OK
                     ' salva modifiche e poi reimposta
                     Call MyBase.Salva(e)
-                    SalvaStatoConModifiche()
+                    ' The base save clears mMod only when it succeeded.
+                    If Not mMod Then SalvaStatoConModifiche()
                 Case DialogResult.No
                     ' non salvare modifiche e poi reimposta
                     Call CaricaDati()
@@ -234,7 +235,7 @@ Public Class fConfCanaliClass
             End Select
         Else
             MyBase.Salva(e)
-            SalvaStatoSenzaModifiche()
+            If Not mMod Then SalvaStatoSenzaModifiche()
         End If
 
     End Sub
@@ -267,12 +268,12 @@ Public Class fConfCanaliClass
                                 If MyTableColl.SalvaDati Then
                                     ' Qui e solo qui, salvo i dati delle uscite etc
                                     CustomElementiSalvati()
+                                    mModificato = True
+                                    SalvaStatoConModifiche()
                                 Else
                                     e.Cancel = True
                                     MsgBox(mErrSalva & " " & MyTableColl.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
                                 End If
-                                mModificato = True
-                                SalvaStatoConModifiche()
                             Case DialogResult.No
                                 ' non salvare modifiche e poi reimposta
                                 e.Cancel = True
@@ -284,12 +285,12 @@ Public Class fConfCanaliClass
                         If MyTableColl.SalvaDati Then
                             ' Qui e solo qui, salvo i dati delle uscite etc
                             CustomElementiSalvati()
+                            mModificato = True
+                            SalvaStatoSenzaModifiche()
                         Else
                             e.Cancel = True
                             MsgBox(mErrSalva & " " & MyTableColl.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
                         End If
-                        mModificato = True
-                        SalvaStatoSenzaModifiche()
                     End If
 
                 Case MsgBoxResult.No
@@ -334,11 +335,12 @@ Public Class fConfCanaliClass
 
             End Select
         Next
-        If Not mMyGest.SalvaDati Then
+        Dim AzioniSalvate As Boolean = mMyGest.SalvaDati
+        If Not AzioniSalvate Then
             MsgBox(mErrSalvaMod & mMyGest.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
         End If
-        ' The serial cleanup and the clearing of the action queue happen only when the criticality
-        ' levels saved; otherwise the queue is kept.
+        ' The serial cleanup happens only when the criticality levels saved, and the clearing of
+        ' the action queue only when the actions saved too; otherwise the queue is kept.
         If Not ListaCriticita.SalvaDati Then
             MsgBox(mErrSalvaCrit & ListaCriticita.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
         Else
@@ -346,7 +348,7 @@ Public Class fConfCanaliClass
             If Not ListaSeriali.SalvaDati Then
                 MsgBox(mErrSalvaSer & ListaSeriali.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
             End If
-            mMyGest.Tipi.Clear()
+            If AzioniSalvate Then mMyGest.Tipi.Clear()
         End If
     End Sub
 

@@ -178,9 +178,10 @@ Public Class fConfUsciteClass
             Select Case ris
                 Case DialogResult.OK
                     Call MyBase.Salva(e)
-                    ' Runs after the base save. It compares against the reloaded state, so only
-                    ' flags that differ from what is now stored are recorded.
-                    Call SalvaStatoConModifiche()
+                    ' Runs after a successful base save (which clears mMod). It compares against
+                    ' the reloaded state, so only flags that differ from what is now stored are
+                    ' recorded.
+                    If Not mMod Then Call SalvaStatoConModifiche()
                 Case DialogResult.No
                     ' No discards this window's edits by reloading everything from the store.
                     Call CaricaDati()
@@ -188,7 +189,7 @@ Public Class fConfUsciteClass
             End Select
         Else
             Call MyBase.Salva(e)
-            Call SalvaStatoSenzaModifiche()
+            If Not mMod Then Call SalvaStatoSenzaModifiche()
         End If
     End Sub
 
@@ -216,12 +217,12 @@ Public Class fConfUsciteClass
                             Case DialogResult.OK
                                 If MyTableColl.SalvaDati() Then
                                     Call CustomElementiSalvati()
+                                    mModificato = True
+                                    Call SalvaStatoConModifiche()
                                 Else
                                     e.Cancel = True
                                     MsgBox(mErrSalva & " " & MyTableColl.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
                                 End If
-                                mModificato = True
-                                Call SalvaStatoConModifiche()
                             Case DialogResult.Cancel
                                 e.Cancel = True
                             Case DialogResult.No
@@ -232,12 +233,12 @@ Public Class fConfUsciteClass
 
                         If MyTableColl.SalvaDati() Then
                             Call CustomElementiSalvati()
+                            mModificato = True
+                            Call SalvaStatoSenzaModifiche()
                         Else
                             e.Cancel = True
                             MsgBox(mErrSalva & " " & MyTableColl.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
                         End If
-                        mModificato = True
-                        Call SalvaStatoSenzaModifiche()
 
                     End If
 
@@ -282,7 +283,8 @@ Public Class fConfUsciteClass
             End Select
         Next
 
-        If Not mMyGest.SalvaDati Then
+        Dim AzioniSalvate As Boolean = mMyGest.SalvaDati
+        If Not AzioniSalvate Then
             MsgBox(mErrSalvaMod & mMyGest.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
         End If
 
@@ -293,8 +295,8 @@ Public Class fConfUsciteClass
             MsgBox(mErrSalvaSer & ListaSeriali.ExMessage, MsgBoxStyle.Exclamation, mMsgBoxCap)
         End If
 
-        ' Cleared so queued actions are not offered or applied again on the next save.
-        mMyGest.Tipi.Clear()
+        ' Cleared once saved, so queued actions are not offered or applied again on the next save.
+        If AzioniSalvate Then mMyGest.Tipi.Clear()
     End Sub
 
     Private Sub ControllaSeriali()

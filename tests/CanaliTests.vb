@@ -83,8 +83,8 @@ Public Class CanaliTests
     End Function
 
     ''' <summary>
-    ''' A rename to a free ID queues the history rename; one onto another input's ID is refused with
-    ''' a message and changes nothing.
+    ''' A rename to a free ID queues the history rename (kept and asked again when its save fails);
+    ''' one onto another input's ID is refused with a message and changes nothing.
     ''' </summary>
     <Fact>
     Public Sub RinominareUnIngressoAccodaLaModificaDegliStorici()
@@ -94,6 +94,9 @@ Public Class CanaliTests
                                                  Trova(Of TextBox)(d, "tbId").Text = "T2"
                                                  Clic(d, "OK_Button")
                                              End Sub)
+        Db.Tabella("CREATE TRIGGER Blocca BEFORE INSERT ON GestioneDB BEGIN SELECT RAISE(ABORT, 'bloccato'); END")
+        Esegui(Sub() Comando(f, "Salva"), Premi(DialogResult.Yes), Premi(DialogResult.OK))
+        Db.Tabella("DROP TRIGGER Blocca")
         Esegui(Sub() Comando(f, "Salva"), Premi(DialogResult.Yes))
         Assert.Equal({"Modificare gli storici dell'ingresso T1 in quelli dell'ingresso T2?"}, Messaggi)
         Dim az As DataRow = Db.Tabella("SELECT * FROM GestioneDB").Rows(0)
@@ -148,6 +151,31 @@ Public Class CanaliTests
         Assert.Equal("Caldo", Db.Tabella("SELECT ET_Nome FROM Etichette where ET_Ingresso='T1'").Rows(0)(0))
         Assert.Equal(3, Db.Tabella("SELECT * FROM CriticitaAllarmi").Rows.Count)
         Esegui(AddressOf f.Close)
+    End Sub
+
+    ''' <summary>
+    ''' While the inputs cannot be saved, neither the Save command nor closing (with or without
+    ''' another user's change) logs the flag change or asks to apply, and the window stays open.
+    ''' </summary>
+    <Fact>
+    Public Sub UnSalvataggioFallitoNonRegistraNullaELaFinestraResta()
+        Avvio.Avvio.Impostazioni("AbilitaManutenzione") = "True"
+        Dim f As fConfCanali = FinestraConT1()
+        Esegui(Sub() Comando(f, "Modifica"), Sub(d)
+                                                 Trova(Of CheckBox)(d, "cbInManut").Checked = True
+                                                 Clic(d, "OK_Button")
+                                             End Sub)
+        Db.Tabella("CREATE TRIGGER Blocca BEFORE INSERT ON ConfCanali BEGIN SELECT RAISE(ABORT, 'bloccato'); END")
+        Esegui(Sub() Comando(f, "Salva"), Premi(DialogResult.OK))
+        ' Each close shows the question and the error, and no apply prompt.
+        Esegui(AddressOf f.Close, Premi(DialogResult.Yes), Premi(DialogResult.OK))
+        Assert.Equal(2, Messaggi.Count)
+        Db.Tabella("update ConfCanali set CC_InCalibrazione=1")
+        Esegui(AddressOf f.Close, Premi(DialogResult.Yes), Sub(d) Clic(d, "Salva_Button"), Premi(DialogResult.OK))
+        Assert.Equal(2, Messaggi.Count)
+        Assert.True(f.Visible)
+        Assert.Empty(Db.Tabella("SELECT * FROM StatoManutenzione").Rows)
+        Esegui(AddressOf f.Close, Premi(DialogResult.No))
     End Sub
 
     ''' <summary>
