@@ -290,9 +290,8 @@ Public Class fNuovaPagina
                 ' would overwrite the stored colour.
                 MylCol(f).BackColor = Drawing.Color.FromArgb(mPag.Colore(f))
                 AggiornaSelezioneColore(f)
-                ' FindString matches by prefix, ignoring case, and returns the first item that
-                ' starts with the stored ID.
-                Dim mystr As Integer = (MyCBIng(f).FindString(mPag.IDIngresso(f)))
+                ' FindStringExact matches the whole stored ID, ignoring case.
+                Dim mystr As Integer = (MyCBIng(f).FindStringExact(mPag.IDIngresso(f)))
                 If mystr > -1 Then
                     MyCBIng(f).SelectedIndex = mystr
                 Else
@@ -326,7 +325,7 @@ Public Class fNuovaPagina
                 MychAll(f).Checked = mPag(f)
 
 
-                Dim myTStr As Integer = (MyCBTr(f).FindString(mPag.AllarmeIng(f)))
+                Dim myTStr As Integer = (MyCBTr(f).FindStringExact(mPag.AllarmeIng(f)))
 
                 If myTStr > -1 Then
                     MyCBTr(f).SelectedIndex = myTStr
@@ -422,7 +421,7 @@ Public Class fNuovaPagina
     End Property
 
     Private Sub ScegliColore(ByVal num As Integer)
-        ColorDialog1.Color = MyCBCol(num).BackColor
+        ColorDialog1.Color = MylCol(num).BackColor
 
         ' A custom colour must be solid, so it can be stored and compared as plain ARGB.
         ColorDialog1.SolidColorOnly = True

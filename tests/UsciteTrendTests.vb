@@ -189,6 +189,28 @@ Public Class UsciteTrendTests
     End Sub
 
     ''' <summary>
+    ''' Traces on another group's input T2 stay on T2, locked, though the user's T20 starts with it.
+    ''' </summary>
+    <Fact>
+    Public Sub LeTracceDiUnAltroGruppoRestanoSulLoroIngresso()
+        DueGruppi()
+        Db.Inserisci("ConfCanali", "CC_ID", "T20")
+        Db.Inserisci("CanaliGruppi", "CG_Canale", "T20", "CG_Gruppo", 1)
+        Db.Inserisci("ConfVisualizza", "CV_Descrizione", "P", "CV_Ingresso1", "T2", "CV_Ingresso2", "T20", "CV_Allarme1Ing", "T2")
+        Dim f = Avvio.Avvio.CreaFinestra("trend")
+        Dim g As DataGridView = Griglia(f)
+        g.CurrentCell = g.Rows(0).Cells(0)
+        Dim modificabile As Boolean = True
+        Esegui(Sub() Comando(f, "Modifica"), Sub(d)
+                                                 modificabile = Trova(Of ComboBox)(d, "cbIng1").Enabled
+                                                 Clic(d, "OK_Button")
+                                             End Sub)
+        Assert.False(modificabile)
+        Assert.Equal({"T2", "T20", "T2"}, {3, 5, 9}.Select(Function(c) g.Rows(0).Cells(c).Value))
+        Esegui(AddressOf f.Close, Premi(DialogResult.No))
+    End Sub
+
+    ''' <summary>
     ''' Alarm slots 0-3 of the grid show the type of the alarm each slot names (1-based, 0 none).
     ''' </summary>
     <Fact>
