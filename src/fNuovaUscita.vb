@@ -515,6 +515,7 @@ Public Class fNuovaUscita
         End If
         If fItem.ShowDialog = System.Windows.Forms.DialogResult.OK Then
         End If
+        fItem.Dispose()
 
     End Sub
 

@@ -333,6 +333,7 @@ Partial Public Class fNuovoInput
         If frm.ShowDialog = DialogResult.OK Then
             'Non c'è nulla su cui fare modifiche
         End If
+        frm.Dispose()
 
 
 
@@ -600,9 +601,9 @@ Partial Public Class fNuovoInput
                         NuovoDir = mSaveDirectory & "\Immagini\"
                         If My.Computer.FileSystem.DirectoryExists(NuovoDir) = False Then
                             My.Computer.FileSystem.CreateDirectory(NuovoDir)
-                            ' The folder is created on first use and given full control for
-                            ' Everyone.
-                            GlobalFunctions.AddDirectorySecurity(NuovoDir, "Everyone", System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow)
+                            ' The folder is created on first use and Everyone may read it, so other
+                            ' users can open the stored documents but not replace them.
+                            GlobalFunctions.AddDirectorySecurity(NuovoDir, "Everyone", System.Security.AccessControl.FileSystemRights.ReadAndExecute, System.Security.AccessControl.AccessControlType.Allow)
                         End If
 
                         ' Overwrite is allowed here, because an existing file was either absent or

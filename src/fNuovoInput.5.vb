@@ -158,5 +158,6 @@ Partial Public Class fNuovoInput
             ' channel list.
             tbFormula.Text = dlg.tbFormula.Text
         End If
+        dlg.Dispose()
     End Sub
 End Class
