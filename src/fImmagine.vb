@@ -4,7 +4,7 @@ Imports ClassiBase
 
 Public Class fImmagine
     Implements ClassiBase.ILanguage
-#Region "P R O P R I E T Ã *** PRIVATE"
+#Region "P R O P R I E T À *** PRIVATE"
 
     Private mNomeFile As String
     Private mIDIngresso As String
@@ -13,7 +13,7 @@ Public Class fImmagine
 
 #End Region
 
-#Region "P R O P R I E T Ã *** PUBLIC"
+#Region "P R O P R I E T À *** PUBLIC"
     Public Property NomeFile() As String
         Get
             NomeFile = mNomeFile

@@ -6,28 +6,6 @@ Partial Public Class fNuovoInput
     Inherits System.Windows.Forms.Form
     Implements IMyDlgFormGroup(Of cIngresso, cListaGruppi, cUtente)
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
-    ' ***********************************************
-    ' *********** VARIABLI INTERNE ******************
-    ' ***********************************************
-
-    ' ********************************************
-    ' ************* EVENTI *********************** 
-    ' ********************************************
-
-    ' *************************************************
-    ' ******* Lingua ****************
-    ' *************************************************
-
-    'variabile per indicare se il dispositivo e' in fase di creazione o di modifica
-
-    ' ******************************************************''
-    ' ********** FINE VARIABILI INTERNE ********************''
-    ' ******************************************************''
-
     ' *************************************************
     ' ****** Gestione dell'interfaccia grafica ********
     ' *************************************************
@@ -639,9 +617,6 @@ Partial Public Class fNuovoInput
         nudDownload.Enabled = cbDataLogger.Checked
     End Sub
 
-    '*******************************************************************************
-    'Soluzione 
-    '*******************************************************************************
     'Cambiamento Uscite
     Private Sub CambiaAzione(ByVal i As Integer, ByVal j As Integer)
 

@@ -8,14 +8,6 @@ Partial Public Class fNuovoInput
     Inherits System.Windows.Forms.Form
     Implements IMyDlgFormGroup(Of cIngresso, cListaGruppi, cUtente)
 
-#Region "ENUM"
-
-#End Region '"ENUM"
-
-#Region "EVENTS"
-
-#End Region '"EVENTS"
-
 #Region "PROPRIETA"
 
     Public Property ListaIngressi() As cConfCanali

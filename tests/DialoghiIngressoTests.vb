@@ -38,7 +38,7 @@ Public Class DialoghiIngressoTests
     End Sub
 
     ''' <summary>
-    ''' Job 5: an image, a procedure and a misc document are copied into SaveDirectory\Immagini
+    ''' An image, a procedure and a misc document are copied into SaveDirectory\Immagini
     ''' (created on first use), the image is previewed in fImmagine, choosing the same file again
     ''' asks before overwriting, and removing the misc document deletes its file; Salva stores the
     ''' names.
@@ -81,7 +81,7 @@ Public Class DialoghiIngressoTests
     End Sub
 
     ''' <summary>
-    ''' Job 6: a click in the formula box of a math input opens FormulaDlg; its operator list, input
+    ''' A click in the formula box of a math input opens FormulaDlg; its operator list, input
     ''' list and keypad (with Back) build the text at the caret, OK copies it back, Salva stores it.
     ''' </summary>
     <Fact>
@@ -110,7 +110,7 @@ Public Class DialoghiIngressoTests
     End Sub
 
     ''' <summary>
-    ''' Job 7 on a serial input with groups on: OK is refused until a group is ticked; the advanced
+    ''' On a serial input with groups on: OK is refused until a group is ticked; the advanced
     ''' dialog refuses OK without a group too, keeps the tick of a group the user is not in unchanged,
     ''' and sets the port's serial settings, maintenance and both webcams (one with credentials). Salva stores
     ''' them all, the password encrypted, and loading gives it back.
@@ -168,7 +168,7 @@ Public Class DialoghiIngressoTests
     End Sub
 
     ''' <summary>
-    ''' Job 8: on the criticality tab, Modifica opens fModificaCrit on the selected level; an empty
+    ''' On the criticality tab, Modifica opens fModificaCrit on the selected level; an empty
     ''' name is refused, the new name and acceptance reach the grid, and Salva stores them.
     ''' </summary>
     <Fact>

@@ -43,7 +43,7 @@ Public Class UsciteTrendTests
     End Function
 
     ''' <summary>
-    ''' Job 11: an output added through fNuovaUscita, copied, renamed and deleted, then saved.
+    ''' An output added through fNuovaUscita, copied, renamed and deleted, then saved.
     ''' </summary>
     <Fact>
     Public Sub UscitaNuovaCopiataRinominataEliminataESalvata()
@@ -79,7 +79,7 @@ Public Class UsciteTrendTests
 
     ''' <summary>
     ''' The address lock gives the loaded outputs the first one's address; the device lock keeps
-    ''' only UnicoDispositivo's outputs (before B12 was mended the other device broke the grid).
+    ''' only UnicoDispositivo's outputs.
     ''' </summary>
     <Fact>
     Public Sub BlocchiDiIndirizziEDispositiviAgisconoSulleUscite()
@@ -119,7 +119,7 @@ Public Class UsciteTrendTests
     End Sub
 
     ''' <summary>
-    ''' Job 12: a page added through fNuovaPagina (trace, colour, alarm trace, zoom), copied, renamed, saved.
+    ''' A page added through fNuovaPagina (trace, colour, alarm trace, zoom), copied, renamed, saved.
     ''' </summary>
     <Fact>
     Public Sub PaginaNuovaCopiataModificataESalvata()
