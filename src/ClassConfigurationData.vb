@@ -133,14 +133,14 @@ Public Class cListaDispositivi
     Public Function CaricaDatiXML() As Boolean
 
 
-        Dim myFile As ObjectModel.ReadOnlyCollection(Of String)
+        Dim myFiles As ObjectModel.ReadOnlyCollection(Of String)
 
         Dim myStr As String
 
         CaricaDatiXML = True
 
-        myFile = My.Computer.FileSystem.GetFiles(mPath, FileIO.SearchOption.SearchTopLevelOnly, New String(0) {"*.xml"})
-        For Each myStr In myFile
+        myFiles = My.Computer.FileSystem.GetFiles(mPath, FileIO.SearchOption.SearchTopLevelOnly, New String(0) {"*.xml"})
+        For Each myStr In myFiles
             ' The result is that of the last file read, so a failure in an earlier file can be
             ' followed by True. mExMessage keeps the message of the latest failure. An empty
             ' folder returns True.
@@ -153,14 +153,14 @@ Public Class cListaDispositivi
     Private Function LeggiFileXml(ByVal iPath As String) As Boolean
         Dim myReader As Xml.XmlTextReader
         Dim myXML As Xml.XmlDocument
-        Dim myValid As Boolean
+        Dim myDispValido As Boolean
 
         Dim myDisp As cDispositivo
         Dim myNode As Xml.XmlNode
 
         Dim myInt As Integer
 
-        Dim myValido As Boolean
+        Dim myVarValido As Boolean
 
         Dim myVar As cVariabile
 
@@ -180,7 +180,7 @@ Public Class cListaDispositivi
             For Each myNode In myXML.GetElementsByTagName("Device")
 
                 myDisp = New cDispositivo
-                myValid = True
+                myDispValido = True
 
                 ' The driver is the DLL next to the description file with the same base name,
                 ' e.g. "C:\dev\abc.xml" gives "C:\dev\abc.dll". Cutting 3 characters assumes
@@ -189,21 +189,21 @@ Public Class cListaDispositivi
 
                 'NAME VARIABLE
                 If myNode.Attributes("name") Is Nothing Then
-                    myValid = False
+                    myDispValido = False
                 Else
                     myDisp.Nome = myNode.Attributes("name").Value
                 End If
 
                 'ID VARIABLE
                 If myNode.Attributes("ID") Is Nothing Then
-                    myValid = False
+                    myDispValido = False
                 Else
                     myDisp.ID = myNode.Attributes("ID").Value
                     ' With the lock on, only the device whose ID equals UnicoDispositivo is
                     ' kept. Its variables are still parsed but discarded with it.
                     If mBloccoDispositivi Then
                         If myDisp.ID <> mUnicoDispositivo Then
-                            myValid = False
+                            myDispValido = False
                         End If
                     End If
 
@@ -214,17 +214,17 @@ Public Class cListaDispositivi
                 ' alone, without dropping the device.
                 For myInt = 0 To myNode.ChildNodes.Count - 1
                     myVar = New cVariabile
-                    myValido = True
+                    myVarValido = True
                     'NAME VARIABLE
                     If myNode.ChildNodes(myInt).Attributes("name") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         myVar.Nome = myNode.ChildNodes(myInt).Attributes("name").Value
                     End If
 
                     'ID VARIABLE
                     If myNode.ChildNodes(myInt).Attributes("ID") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         myVar.ID = myNode.ChildNodes(myInt).Attributes("ID").Value
                     End If
@@ -232,7 +232,7 @@ Public Class cListaDispositivi
                     'TYPE VARIABLE
 
                     If myNode.ChildNodes(myInt).Attributes("type") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         Dim myTipo As String = myNode.ChildNodes(myInt).Attributes("type").Value
                         ' A type other than exactly "Analog" or "Digital" still counts as
@@ -246,37 +246,37 @@ Public Class cListaDispositivi
 
                     'INDIRIZZO
                     If myNode.ChildNodes(myInt).Attributes("address") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         myVar.Indirizzo = myNode.ChildNodes(myInt).Attributes("address").Value
                     End If
 
                     'READABLE VARIABLE
                     If myNode.ChildNodes(myInt).Attributes("read") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         myVar.Readable = myNode.ChildNodes(myInt).Attributes("read").Value
                     End If
 
                     'WRITABLE VARIABLE
                     If myNode.ChildNodes(myInt).Attributes("write") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         myVar.Writable = myNode.ChildNodes(myInt).Attributes("write").Value
                     End If
 
                     'DATALOGGER SUPPORT
                     If myNode.ChildNodes(myInt).Attributes("DataLoggerSupport") Is Nothing Then
-                        myValido = False
+                        myVarValido = False
                     Else
                         myVar.DataLogger = myNode.ChildNodes(myInt).Attributes("DataLoggerSupport").Value
                     End If
 
-                    If myValido Then myDisp.Variabili.Add(myVar)
+                    If myVarValido Then myDisp.Variabili.Add(myVar)
 
                 Next
 
-                If myValid Then Inserisci(myDisp)
+                If myDispValido Then Inserisci(myDisp)
 
             Next
 
@@ -299,7 +299,7 @@ Public Class cListaEtichette
     Implements ICloneable
 
     Private mIDIngresso As String
-    Private tempInt As Integer = 1
+    Private mProssimoID As Integer = 1
 
     Sub New()
         MyBase.New()
@@ -317,7 +317,7 @@ Public Class cListaEtichette
     Public Overrides Function CaricaDati() As Boolean
         ' IDs are numbered 1..n in the order rows come back. The reset makes each load start
         ' again from 1.
-        tempInt = 1
+        mProssimoID = 1
         ' Doubling single quotes keeps the ID inside the SQL string literal.
         SelectQuery = "SELECT * FROM Etichette where ET_Ingresso='" & mIDIngresso.Replace("'", "''") & "'"
         Return MyBase.CaricaDati()
@@ -335,13 +335,13 @@ Public Class cListaEtichette
             ' Overwritten with each row's own value. It matches the filter except for
             ' trimming.
             mIDIngresso = myRow.Item("ET_Ingresso").ToString.Trim
-            .ID = tempInt
+            .ID = mProssimoID
             .Nome = myRow.Item("ET_Nome").ToString.Trim
             .PrimoOperatore = myRow.Item("ET_PrimoOperatore")
             .PrimoLimite = myRow.Item("ET_PrimoValore")
             .SecondoOperatore = myRow.Item("ET_SecondoOperatore")
             .SecondoLimite = myRow.Item("ET_SecondoValore")
-            tempInt = tempInt + 1
+            mProssimoID = mProssimoID + 1
         End With
         MyBase.RiempiCampi(p, myRow)
     End Sub
@@ -384,7 +384,7 @@ Public Class cListaEtichette
     ''' <summary>
     ''' ICloneable.Clone hands back the same typed copy.
     ''' </summary>
-    Private Function Clone1() As Object Implements System.ICloneable.Clone
+    Private Function ICloneable_Clone() As Object Implements System.ICloneable.Clone
         Return Me.Clone()
     End Function
 End Class

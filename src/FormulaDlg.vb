@@ -56,11 +56,11 @@ Public Class FormulaDlg
     Private Sub InsertChar(ByVal iCh As String)
         ' The caret is read before Text is assigned, because assigning Text moves the caret back
         ' to the start.
-        Dim ii As Int32 = tbFormula.SelectionStart
-        tbFormula.Text = tbFormula.Text.Insert(ii, iCh)
+        Dim PosCursore As Int32 = tbFormula.SelectionStart
+        tbFormula.Text = tbFormula.Text.Insert(PosCursore, iCh)
         tbFormula.Focus()
         tbFormula.SelectionLength = 0
-        tbFormula.SelectionStart = ii + iCh.Length
+        tbFormula.SelectionStart = PosCursore + iCh.Length
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         InsertChar("1")
@@ -111,10 +111,10 @@ Public Class FormulaDlg
     ''' removed.
     ''' </summary>
     Private Sub ButtonBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBack.Click
-        Dim ii As Int32 = tbFormula.SelectionStart
-        If ii > 0 Then
-            tbFormula.Text = tbFormula.Text.Remove(ii - 1, 1)
-            tbFormula.SelectionStart = ii - 1
+        Dim PosCursore As Int32 = tbFormula.SelectionStart
+        If PosCursore > 0 Then
+            tbFormula.Text = tbFormula.Text.Remove(PosCursore - 1, 1)
+            tbFormula.SelectionStart = PosCursore - 1
         End If
         tbFormula.Focus()
         tbFormula.SelectionLength = 0

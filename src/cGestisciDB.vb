@@ -37,11 +37,11 @@ Public Class cGestisciDB
         Return MyBase.SalvaDati()
     End Function
 
-    Private Sub AggiornaForm(ByRef MyInt As Integer, ByVal MyMax As Integer, ByVal MyDescr As String)
+    Private Sub AggiornaForm(ByRef Fatto As Integer, ByVal MyMax As Integer, ByVal MyDescr As String)
 
-        MyInt = MyInt + 1
-        mMyForm.pbDB.Value = MyInt
-        mMyForm.lPercent.Text = (MyInt * 100 / MyMax) & "%"
+        Fatto = Fatto + 1
+        mMyForm.pbDB.Value = Fatto
+        mMyForm.lPercent.Text = (Fatto * 100 / MyMax) & "%"
         mMyForm.lDescrizione.Text = MyDescr
         mMyForm.Refresh()
 

@@ -126,7 +126,7 @@ Public Class fConfCanaliClass
     Private mMyGest As New cGestisciDB
     Private ListaCriticita As New cListaCriticita
     Private mListaUscite As New cConfUscite
-    Private mTempInt As Integer = 0
+    Private mContatoreAzioni As Integer = 0
     Private mAddr As String = ""
     Private mMyAz As New cAZDB
     Private mNowListaIngressi As New cConfCanali
@@ -510,9 +510,9 @@ Public Class fConfCanaliClass
         mMyAz.IDIngressoCambia = MyCollObj.ID
         mMyAz.Azione = cAZDB.AZIONE_DB.AD_MODIFICA
         ' Keys run "p0", "p1", … and the counter is never reset, so keys stay unique across saves.
-        mMyAz.ID = "p" & mTempInt
+        mMyAz.ID = "p" & mContatoreAzioni
         mMyGest.Inserisci(mMyAz)
-        mTempInt += 1
+        mContatoreAzioni += 1
     End Sub
 
     ''' <summary>
@@ -523,9 +523,9 @@ Public Class fConfCanaliClass
         Dim MyDl As New cAZDB
         MyDl.IDIngresso = MyCollObj.ID
         MyDl.Azione = cAZDB.AZIONE_DB.AD_CANCELLA
-        MyDl.ID = "p" & mTempInt
+        MyDl.ID = "p" & mContatoreAzioni
         mMyGest.Inserisci(MyDl)
-        mTempInt += 1
+        mContatoreAzioni += 1
     End Sub
 
     ''' <summary>
@@ -616,17 +616,17 @@ Public Class fConfCanaliClass
     ''' Inputs found in just one list are ignored, and other field changes do not count.
     ''' </summary>
     Private Function CercaModifiche() As Boolean
-        Dim mFirst As Boolean = False
-        For Each i As cIngresso In mUltimaListaIngressi.Tipi.Values
-            If mNowListaIngressi.Tipi.Contains(i.ID) Then
-                Dim nil As cIngresso = CType(mNowListaIngressi.Tipi.Item(i.ID), cIngresso)
-                If Not i.InManutenzione = nil.InManutenzione Or Not i.InCalibrazione = nil.InCalibrazione Then
-                    mFirst = True
+        Dim Trovata As Boolean = False
+        For Each ItemOld As cIngresso In mUltimaListaIngressi.Tipi.Values
+            If mNowListaIngressi.Tipi.Contains(ItemOld.ID) Then
+                Dim ItemNow As cIngresso = CType(mNowListaIngressi.Tipi.Item(ItemOld.ID), cIngresso)
+                If Not ItemOld.InManutenzione = ItemNow.InManutenzione Or Not ItemOld.InCalibrazione = ItemNow.InCalibrazione Then
+                    Trovata = True
                     Exit For
                 End If
             End If
         Next
-        Return mFirst
+        Return Trovata
     End Function
 
     ''' <summary>
@@ -635,16 +635,16 @@ Public Class fConfCanaliClass
     ''' </summary>
     Private Function SalvaStatoSenzaModifiche() As Boolean
         Dim res As Boolean = True
-        Dim nil As cIngresso
+        Dim ItemNow As cIngresso
 
-        For Each i As cIngresso In mUltimaListaIngressi.Tipi.Values
-            If MyTableColl.Tipi.Contains(i.ID) Then
-                nil = CType(MyTableColl.Tipi.Item(i.ID), cIngresso)
-                If Not i.InManutenzione = nil.InManutenzione Then
-                    MyTableColl.InsertManutenzione(nil, mUtente)
+        For Each ItemOld As cIngresso In mUltimaListaIngressi.Tipi.Values
+            If MyTableColl.Tipi.Contains(ItemOld.ID) Then
+                ItemNow = CType(MyTableColl.Tipi.Item(ItemOld.ID), cIngresso)
+                If Not ItemOld.InManutenzione = ItemNow.InManutenzione Then
+                    MyTableColl.InsertManutenzione(ItemNow, mUtente)
                 End If
-                If Not i.InCalibrazione = nil.InCalibrazione Then
-                    MyTableColl.InsertCalibrazione(nil, mUtente)
+                If Not ItemOld.InCalibrazione = ItemNow.InCalibrazione Then
+                    MyTableColl.InsertCalibrazione(ItemNow, mUtente)
                 End If
             End If
 
@@ -659,16 +659,16 @@ Public Class fConfCanaliClass
     ''' </summary>
     Private Function SalvaStatoConModifiche() As Boolean
         Dim res As Boolean = True
-        Dim nil As cIngresso
+        Dim ItemNow As cIngresso
 
-        For Each i As cIngresso In mNowListaIngressi.Tipi.Values
-            If MyTableColl.Tipi.Contains(i.ID) Then
-                nil = CType(MyTableColl.Tipi.Item(i.ID), cIngresso)
-                If Not i.InManutenzione = nil.InManutenzione Then
-                    MyTableColl.InsertManutenzione(nil, mUtente)
+        For Each ItemOld As cIngresso In mNowListaIngressi.Tipi.Values
+            If MyTableColl.Tipi.Contains(ItemOld.ID) Then
+                ItemNow = CType(MyTableColl.Tipi.Item(ItemOld.ID), cIngresso)
+                If Not ItemOld.InManutenzione = ItemNow.InManutenzione Then
+                    MyTableColl.InsertManutenzione(ItemNow, mUtente)
                 End If
-                If Not i.InCalibrazione = nil.InCalibrazione Then
-                    MyTableColl.InsertCalibrazione(nil, mUtente)
+                If Not ItemOld.InCalibrazione = ItemNow.InCalibrazione Then
+                    MyTableColl.InsertCalibrazione(ItemNow, mUtente)
                 End If
             End If
         Next

@@ -16,7 +16,7 @@ Public Class fConfUsciteClass
     Private ListaSeriali As New cListaSeriali
     Private mMyGest As New cGestisciDB
     Private mMyAz As New cAZDB
-    Private mTempInt As Int32 = 0
+    Private mContatoreAzioni As Int32 = 0
     Private mPath As String
     Private mMaxUscite As Int32 = 0
 
@@ -300,29 +300,29 @@ Public Class fConfUsciteClass
     End Sub
 
     Private Sub ControllaSeriali()
-        Dim sel As Boolean = False
-        Dim selInt As Int32 = 0
+        Dim InTipi As Boolean = False
+        Dim counter As Int32 = 0
         ' Keys are collected first and removed after the loop, so the enumeration over Tipi.Values
         ' is not changed while it runs. A port counts as used when its ID equals some output's
         ' Porta.
-        Dim selIDX() As String = New String() {}
+        Dim MyDelSer() As String = New String() {}
         For Each mySer As cImpSeriale In ListaSeriali.Tipi.Values
-            sel = False
+            InTipi = False
             For Each myUsc As cUscita In MyTableColl.Tipi.Values
                 If mySer.ID = myUsc.Porta Then
-                    sel = True
+                    InTipi = True
                     Exit For
                 End If
             Next
-            If Not sel Then
-                ReDim Preserve selIDX(selInt)
-                selIDX(selInt) = mySer.Key
-                selInt += 1
+            If Not InTipi Then
+                ReDim Preserve MyDelSer(counter)
+                MyDelSer(counter) = mySer.Key
+                counter += 1
             End If
         Next
-        If selInt > 0 Then
-            For X As Int32 = 0 To selInt - 1
-                ListaSeriali.Tipi.Remove(selIDX(X))
+        If counter > 0 Then
+            For X As Int32 = 0 To counter - 1
+                ListaSeriali.Tipi.Remove(MyDelSer(X))
             Next
         End If
 
@@ -423,19 +423,19 @@ Public Class fConfUsciteClass
     Protected Overrides Sub CustomFooterIdCambiato(ByVal MyCollObj As cUscita)
         mMyAz.IDIngressoCambia = MyCollObj.ID
         mMyAz.Azione = cAZDB.AZIONE_DB.AD_MODIFICA_USCITA
-        ' The "p" plus counter key is unique within this window. mTempInt is never reset, so keys
-        ' do not collide across saves.
-        mMyAz.ID = "p" & mTempInt
+        ' The "p" plus counter key is unique within this window. mContatoreAzioni is never reset, so
+        ' keys do not collide across saves.
+        mMyAz.ID = "p" & mContatoreAzioni
         mMyGest.Inserisci(mMyAz)
-        mTempInt += 1
+        mContatoreAzioni += 1
     End Sub
     Protected Overrides Sub CustomFooterEliminato(ByVal MyCollObj As cUscita)
         Dim myAz As New cAZDB
         myAz.IDIngresso = MyCollObj.ID
         myAz.Azione = cAZDB.AZIONE_DB.AD_CANCELLA_USCITA
-        myAz.ID = "p" & mTempInt
+        myAz.ID = "p" & mContatoreAzioni
         mMyGest.Inserisci(myAz)
-        mTempInt += 1
+        mContatoreAzioni += 1
 
     End Sub
 
@@ -465,13 +465,13 @@ Public Class fConfUsciteClass
     ''' </summary>
     Private Function CercaModifiche() As Boolean
         Dim ris As Boolean = False
-        Dim mItemOld As cUscita
-        Dim mItemNow As cUscita
-        For Each mItemOld In mUltimaListaUscite.Tipi.Values
-            If mNowListaUscite.Tipi.Contains(mItemOld.ID) Then
-                mItemNow = mNowListaUscite.Tipi.Item(mItemOld.ID)
-                If (mItemOld.InManutenzione <> mItemNow.InManutenzione) Or _
-                   (mItemOld.InCalibrazione <> mItemNow.InCalibrazione) Then
+        Dim ItemOld As cUscita
+        Dim ItemNow As cUscita
+        For Each ItemOld In mUltimaListaUscite.Tipi.Values
+            If mNowListaUscite.Tipi.Contains(ItemOld.ID) Then
+                ItemNow = mNowListaUscite.Tipi.Item(ItemOld.ID)
+                If (ItemOld.InManutenzione <> ItemNow.InManutenzione) Or _
+                   (ItemOld.InCalibrazione <> ItemNow.InCalibrazione) Then
                     ris = True
                     Exit For
                 End If
@@ -486,15 +486,15 @@ Public Class fConfUsciteClass
     ''' </summary>
     Private Function SalvaStatoSenzaModifiche() As Boolean
         Dim ris As Boolean = True
-        Dim mItemOld As cUscita
-        Dim mItemNow As cUscita
-        For Each mItemOld In mUltimaListaUscite.Tipi.Values
-            If MyTableColl.Tipi.Contains(mItemOld.ID) Then
-                mItemNow = MyTableColl.Tipi.Item(mItemOld.ID)
-                If (mItemOld.InManutenzione <> mItemNow.InManutenzione) Then _
-                    MyTableColl.InsertManutenzione(mItemNow, mUtente)
-                If (mItemOld.InCalibrazione <> mItemNow.InCalibrazione) Then _
-                    MyTableColl.InsertCalibrazione(mItemNow, mUtente)
+        Dim ItemOld As cUscita
+        Dim ItemNow As cUscita
+        For Each ItemOld In mUltimaListaUscite.Tipi.Values
+            If MyTableColl.Tipi.Contains(ItemOld.ID) Then
+                ItemNow = MyTableColl.Tipi.Item(ItemOld.ID)
+                If (ItemOld.InManutenzione <> ItemNow.InManutenzione) Then _
+                    MyTableColl.InsertManutenzione(ItemNow, mUtente)
+                If (ItemOld.InCalibrazione <> ItemNow.InCalibrazione) Then _
+                    MyTableColl.InsertCalibrazione(ItemNow, mUtente)
             End If
         Next
 
@@ -506,15 +506,15 @@ Public Class fConfUsciteClass
     ''' </summary>
     Private Function SalvaStatoConModifiche() As Boolean
         Dim ris As Boolean = True
-        Dim mItemOld As cUscita
-        Dim mItemNow As cUscita
-        For Each mItemOld In mNowListaUscite.Tipi.Values
-            If MyTableColl.Tipi.Contains(mItemOld.ID) Then
-                mItemNow = MyTableColl.Tipi.Item(mItemOld.ID)
-                If (mItemOld.InManutenzione <> mItemNow.InManutenzione) Then _
-                    MyTableColl.InsertManutenzione(mItemNow, mUtente)
-                If (mItemOld.InCalibrazione <> mItemNow.InCalibrazione) Then _
-                    MyTableColl.InsertCalibrazione(mItemNow, mUtente)
+        Dim ItemOld As cUscita
+        Dim ItemNow As cUscita
+        For Each ItemOld In mNowListaUscite.Tipi.Values
+            If MyTableColl.Tipi.Contains(ItemOld.ID) Then
+                ItemNow = MyTableColl.Tipi.Item(ItemOld.ID)
+                If (ItemOld.InManutenzione <> ItemNow.InManutenzione) Then _
+                    MyTableColl.InsertManutenzione(ItemNow, mUtente)
+                If (ItemOld.InCalibrazione <> ItemNow.InCalibrazione) Then _
+                    MyTableColl.InsertCalibrazione(ItemNow, mUtente)
             End If
         Next
 

@@ -291,9 +291,9 @@ Public Class fNuovaPagina
                 MylCol(f).BackColor = Drawing.Color.FromArgb(mPag.Colore(f))
                 AggiornaSelezioneColore(f)
                 ' FindStringExact matches the whole stored ID, ignoring case.
-                Dim mystr As Integer = (MyCBIng(f).FindStringExact(mPag.IDIngresso(f)))
-                If mystr > -1 Then
-                    MyCBIng(f).SelectedIndex = mystr
+                Dim indice As Integer = (MyCBIng(f).FindStringExact(mPag.IDIngresso(f)))
+                If indice > -1 Then
+                    MyCBIng(f).SelectedIndex = indice
                 Else
                     ' The channel exists but is outside the user's groups. It is added and locked
                     ' so it is kept on save but cannot be changed.
@@ -325,10 +325,10 @@ Public Class fNuovaPagina
                 MychAll(f).Checked = mPag(f)
 
 
-                Dim myTStr As Integer = (MyCBTr(f).FindStringExact(mPag.AllarmeIng(f)))
+                Dim indiceTr As Integer = (MyCBTr(f).FindStringExact(mPag.AllarmeIng(f)))
 
-                If myTStr > -1 Then
-                    MyCBTr(f).SelectedIndex = myTStr
+                If indiceTr > -1 Then
+                    MyCBTr(f).SelectedIndex = indiceTr
                 Else
                     If ListaCan.Tipi.Contains(mPag.AllarmeIng(f)) Then
                         MyCBTr(f).Items.Add(mPag.AllarmeIng(f))

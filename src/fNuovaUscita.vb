@@ -296,15 +296,15 @@ Public Class fNuovaUscita
             cbSms.Checked = MyUscita.SmsFall
 
             If ListaDisp.Tipi.Contains(MyUscita.Dispositivo) Then
-                Dim DispIng As cDispositivo
-                DispIng = ListaDisp.Tipi(MyUscita.Dispositivo)
+                Dim DispUscita As cDispositivo
+                DispUscita = ListaDisp.Tipi(MyUscita.Dispositivo)
                 ' Selecting the device rebuilds cbVariabile and resets it to mAltro, which
                 ' re-enables nudIndirizzo.
-                cbSonda.SelectedItem = DispIng.Nome
+                cbSonda.SelectedItem = DispUscita.Nome
                 ' The address is set before the loop, so a value that matches no listed variable
                 ' stays under "Altro".
                 nudIndirizzo.Value = MyUscita.Indirizzo
-                For Each Var As cVariabile In DispIng.Variabili
+                For Each Var As cVariabile In DispUscita.Variabili
                     If Var.Indirizzo = MyUscita.Indirizzo Then
                         cbVariabile.SelectedItem = Var.Nome
                         Exit For

@@ -169,9 +169,9 @@ Partial Public Class fNuovoInput
         Dim uscita As cUscita
         Dim c As Criticita
 
-        Dim d1 As New Drawing.Point(15, 157)
-        tbFormula.Location = d1
-        cbSorgente.Location = d1
+        Dim PosCampo As New Drawing.Point(15, 157)
+        tbFormula.Location = PosCampo
+        cbSorgente.Location = PosCampo
 
         cbTipoIngresso.Items.Clear()
         cbTipoIngresso.Items.Add(mAnalogico)

@@ -139,12 +139,12 @@ Partial Public Class fNuovoInput
 
     End Sub
 
-    Private Sub VisFormula(ByVal Visible As Boolean)
-        tbFormula.Visible = Visible
+    Private Sub VisFormula(ByVal Visibile As Boolean)
+        tbFormula.Visible = Visibile
     End Sub
 
-    Private Sub VisSorgente(ByVal Visible As Boolean)
-        cbSorgente.Visible = Visible
+    Private Sub VisSorgente(ByVal Visibile As Boolean)
+        cbSorgente.Visible = Visibile
     End Sub
 
     ''' <summary>
@@ -263,7 +263,7 @@ Partial Public Class fNuovoInput
         RaiseEvent UserActive()
 
         Dim frm As New fImpostazioniAvanzate
-        Dim IDS As String
+        Dim NumPorta As String
 
         frm.Ingresso = MyIngr
         frm.ListaGruppi = mListaGruppi
@@ -277,15 +277,15 @@ Partial Public Class fNuovoInput
         MyIngr.TipoCom = CType(cbCom.SelectedIndex, cIngresso.TIPO_COM)
 
         If MyIngr.TipoCom = cIngresso.TIPO_COM.TC_SERIALE Or MyIngr.TipoCom = cIngresso.TIPO_COM.TC_SERIALECELLULARE Then
-            IDS = ""
+            NumPorta = ""
             ' The port number is the text after its first three characters, e.g. "COM3" gives "3",
             ' so Porta = 3. Text of three characters or fewer, or a non-numeric rest, gives port
             ' 0.
             If cbPorta.Text.Length > 3 Then
-                IDS = cbPorta.Text.Substring(3, cbPorta.Text.Length - 3)
+                NumPorta = cbPorta.Text.Substring(3, cbPorta.Text.Length - 3)
             End If
-            If IsNumeric(IDS) Then
-                MyIngr.Porta = CType(IDS, Integer)
+            If IsNumeric(NumPorta) Then
+                MyIngr.Porta = CType(NumPorta, Integer)
             Else
                 MyIngr.Porta = 0
             End If
@@ -542,7 +542,7 @@ Partial Public Class fNuovoInput
         ' Copies a chosen file into mSaveDirectory\Immagini and saves only its name on the
         ' channel, according to tipo. Because only the name is kept, two attachments with the same
         ' file name share one stored file.
-        Dim ImStr As String = ""
+        Dim NomeFile As String = ""
         Dim RValue As DialogResult
         Dim Ex As Exception
         ' True by default, so the copy goes ahead without asking when no file of that name exists
@@ -565,9 +565,9 @@ Partial Public Class fNuovoInput
             If ofdCanali.FileName <> "" Then
                 Try
 
-                    ImStr = System.IO.Path.GetFileName(ofdCanali.FileName)
-                    If My.Computer.FileSystem.FileExists(mSaveDirectory & "\Immagini\" & ImStr) Then
-                        If MsgBox(mFileStr & ImStr & mSovra, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+                    NomeFile = System.IO.Path.GetFileName(ofdCanali.FileName)
+                    If My.Computer.FileSystem.FileExists(mSaveDirectory & "\Immagini\" & NomeFile) Then
+                        If MsgBox(mFileStr & NomeFile & mSovra, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
                             DoIt = True
                         Else
                             ' If the user declines to overwrite, nothing is copied and the channel
@@ -587,19 +587,19 @@ Partial Public Class fNuovoInput
                         ' Overwrite is allowed here, because an existing file was either absent or
                         ' confirmed above. The channel field is set only after the copy succeeds,
                         ' so a failed copy leaves it unchanged.
-                        My.Computer.FileSystem.CopyFile(ofdCanali.FileName, mSaveDirectory & "\Immagini\" & ImStr, True)
+                        My.Computer.FileSystem.CopyFile(ofdCanali.FileName, mSaveDirectory & "\Immagini\" & NomeFile, True)
                         Select Case tipo
                             Case TIPO_FILE.TF_LOC
-                                MyIngr.Immagine = ImStr
+                                MyIngr.Immagine = NomeFile
                                 lImmagine.Text = MyIngr.Immagine
 
 
                             Case TIPO_FILE.TF_PROC
-                                MyIngr.Procedura = ImStr
+                                MyIngr.Procedura = NomeFile
                                 lProcedura.Text = MyIngr.Procedura
 
                             Case TIPO_FILE.TF_VAR
-                                MyIngr.Varie = ImStr
+                                MyIngr.Varie = NomeFile
                                 lVarie.Text = MyIngr.Varie
 
                         End Select
