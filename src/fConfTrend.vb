@@ -51,11 +51,11 @@ Public Class fConfTrend
             Return Contenuto.Modificato
         End Get
     End Property
-    Private Sub fConfTrend2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub fConfTrend_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Contenuto.BaseFormClosing(e)
     End Sub
 
-    Private Sub fConfTrend2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub fConfTrend_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The helper is given this form's grid and status label on Load.
         Contenuto.Dgw = dgwConfTrend
 

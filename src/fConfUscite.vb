@@ -149,11 +149,11 @@ Public Class fConfUscite
     ''' <summary>
     ''' Contenuto receives the closing event arguments, so it can act on the close.
     ''' </summary>
-    Private Sub fConfCanali_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub fConfUscite_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Contenuto.BaseFormClosing(e)
     End Sub
 
-    Private Sub fConfCanali_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fConfUscite_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Contenuto fills this form's grid, so the grid must be handed over here.
         Contenuto.Dgw = dgwConfCanali
         Contenuto.StatusLabel = StatusLabel()
