@@ -58,11 +58,11 @@ Public Class cListaDispositivi
         Inserisci = 0
         ' Keys are the ID text. A repeated ID is refused with -1 and the first entry is kept.
         ' Keys of a VB Collection compare without regard to case.
-        If mTipi.Contains(iDisp.ID.ToString) Then
+        If mTipi.Contains(iDisp.ID) Then
             Inserisci = -1
 
         Else
-            mTipi.Add(iDisp, iDisp.ID.ToString)
+            mTipi.Add(iDisp, iDisp.ID)
         End If
     End Function
 

@@ -134,8 +134,7 @@ Public Class FormulaDlg
         Dim ing As cIngresso
         cbIngressi.BeginUpdate()
         cbIngressi.Items.Clear()
-        ' The cast exposes Tipi, whose values are the inputs listed here.
-        For Each ing In CType(mListaIngressi, cMyTableColl(Of cIngresso, String)).Tipi.Values
+        For Each ing In mListaIngressi.Tipi.Values
             ' With groups enabled, only inputs whose groups the current user belongs to are
             ' offered. Otherwise every input is listed.
             If ListaGruppi.AbilitaGruppi Then

@@ -377,13 +377,11 @@ Public Class cConfCanali
     End Sub
     Protected Overrides Function DeleteQueryGruppi(ByVal p As cIngresso) As String
         ' Single quotes in the ID are doubled so that the ID stays inside the SQL string literal.
-        Dim s As String = "delete from CanaliGruppi where CG_Canale = '" & p.ID.Replace("'", "''") & "'"
-        Return s
+        Return "delete from CanaliGruppi where CG_Canale = '" & p.ID.Replace("'", "''") & "'"
     End Function
     Protected Overrides Function QueryGruppi(ByVal p As cIngresso) As String
         ' Only groups with GR_Attivo true are loaded for the channel.
-        Dim s As String = "SELECT * FROM CanaliGruppi inner join Gruppi on CG_Gruppo=GR_ID where CG_Canale='" & p.ID.Replace("'", "''") & "' and GR_Attivo='true'"
-        Return s
+        Return "SELECT * FROM CanaliGruppi inner join Gruppi on CG_Gruppo=GR_ID where CG_Canale='" & p.ID.Replace("'", "''") & "' and GR_Attivo='true'"
     End Function
     ''' <summary>
     ''' The channel key is a string supplied by ValoreParametroStr. This returns 0.
@@ -412,9 +410,7 @@ Public Class cConfCanali
             End Try
             Dim sqlTran As SqlTransaction = Connection.BeginTransaction
             Try
-                Dim mStoredProcedure As String
-                mStoredProcedure = "INSERT_STATOMANUTENZIONE"
-                Dim Comm As New SqlCommand(mStoredProcedure, Connection)
+                Dim Comm As New SqlCommand("INSERT_STATOMANUTENZIONE", Connection)
                 Comm.CommandType = CommandType.StoredProcedure
                 Comm.Transaction = sqlTran
                 Dim ObjParam As SqlParameter
@@ -459,9 +455,7 @@ Public Class cConfCanali
             End Try
             Dim sqlTran As SqlTransaction = Connection.BeginTransaction
             Try
-                Dim mStoredProcedure As String
-                mStoredProcedure = "INSERT_STATOMANUTENZIONE"
-                Dim Comm As New SqlCommand(mStoredProcedure, Connection)
+                Dim Comm As New SqlCommand("INSERT_STATOMANUTENZIONE", Connection)
                 Comm.CommandType = CommandType.StoredProcedure
                 Comm.Transaction = sqlTran
                 Dim ObjParam As SqlParameter

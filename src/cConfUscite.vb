@@ -198,14 +198,12 @@ Public Class cConfUscite
     Protected Overrides Function DeleteQueryGruppi(ByVal p As cUscita) As String
         ' The ID is concatenated into the SQL text, so single quotes are doubled. For example, O'1
         ' becomes 'O''1'.
-        Dim sql As String = "delete from UsciteGruppi where IG_Uscita = '" & p.ID.Replace("'", "''") & "'"
-        Return sql
+        Return "delete from UsciteGruppi where IG_Uscita = '" & p.ID.Replace("'", "''") & "'"
     End Function
 
     Protected Overrides Function QueryGruppi(ByVal p As cUscita) As String
         ' Only links to groups with GR_Attivo true are loaded.
-        Dim sql As String = "SELECT * FROM UsciteGruppi inner join Gruppi on IG_Gruppo=GR_ID where IG_Uscita='" & p.ID.Replace("'", "''") & "' and GR_Attivo='true'"
-        Return sql
+        Return "SELECT * FROM UsciteGruppi inner join Gruppi on IG_Gruppo=GR_ID where IG_Uscita='" & p.ID.Replace("'", "''") & "' and GR_Attivo='true'"
     End Function
 
     Protected Overrides Sub RiempiCampi(ByVal p As cUscita, ByVal myRow As System.Data.DataRow)
@@ -261,13 +259,11 @@ Public Class cConfUscite
     ''' This always returns 0. The output is identified by the string value from ValoreParametroStr.
     ''' </summary>
     Protected Overrides Function ValoreParametroInt(ByVal p As cUscita) As Short
-        Dim idg As Short = 0
-        Return idg
+        Return 0
     End Function
 
     Protected Overrides Function ValoreParametroStr(ByVal p As cUscita) As String
-        Dim ids As String = p.ID
-        Return ids
+        Return p.ID
     End Function
 
 
@@ -281,7 +277,6 @@ Public Class cConfUscite
         ' own transaction. On a connection or command failure it returns False and leaves the
         ' message in mExMessage.
         Dim res As Boolean = True
-        Dim sql As String
         Using cnn As New System.Data.SqlClient.SqlConnection(mConnStr)
             Try
                 cnn.Open()
@@ -292,8 +287,7 @@ Public Class cConfUscite
 
             Dim sqlTran As SqlClient.SqlTransaction = cnn.BeginTransaction
             Try
-                sql = "INSERT_STATOMANUTENZIONE"
-                Dim cmd As New SqlClient.SqlCommand(sql, cnn)
+                Dim cmd As New SqlClient.SqlCommand("INSERT_STATOMANUTENZIONE", cnn)
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Transaction = sqlTran
                 Dim dbParam As System.Data.SqlClient.SqlParameter
@@ -340,7 +334,6 @@ Public Class cConfUscite
     ' ''' </summary>
     Public Function InsertCalibrazione(ByVal iUsc As cUscita, ByVal iUtente As cUtente) As Boolean
         Dim res As Boolean = True
-        Dim sql As String
         Using cnn As New System.Data.SqlClient.SqlConnection(mConnStr)
             Try
                 cnn.Open()
@@ -353,8 +346,7 @@ Public Class cConfUscite
             Try
                 ' Same procedure and parameters as InsertManutenzione. Only Campo and Valore
                 ' differ.
-                sql = "INSERT_STATOMANUTENZIONE"
-                Dim cmd As New SqlClient.SqlCommand(sql, cnn)
+                Dim cmd As New SqlClient.SqlCommand("INSERT_STATOMANUTENZIONE", cnn)
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Transaction = sqlTran
                 Dim dbParam As System.Data.SqlClient.SqlParameter

@@ -139,13 +139,9 @@ Public Class cListaCriticita
   ''' <param name="ID"></param>
   ''' <returns></returns>
   Function GetLevelByID(ByVal ID As Short) As String
-    Dim s As String = ""
-
     ' Uses the same lookup as GetByID, so it also does not check that the ID exists.
     Dim c As Criticita = mTipi(ID)
-    s = c.Nome
-
-    Return s
+    Return c.Nome
   End Function
 
   ''' <summary>

@@ -394,7 +394,7 @@ Public Class fConfCanaliClass
 
         Dim myDisp As cDispositivo
         With myObj
-            myDisp = CType(ListaDisp.Tipi(.Dispositivo.ToString), cDispositivo)
+            myDisp = CType(ListaDisp.Tipi(.Dispositivo), cDispositivo)
 
             Dgw.Rows.Add(New Object() { _
             .ID, .NomeIngresso, StringaTipoIngresso(.TipoIngresso), StringaTipoAbilita(.Abilitato), StringaTipoAbilita(.InManutenzione), StringaTipoAbilita(.InCalibrazione), _

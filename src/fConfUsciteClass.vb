@@ -163,7 +163,6 @@ Public Class fConfUsciteClass
 
     Public Overrides Sub Salva(ByVal e As System.EventArgs)
         Dim lDlg As fModificheDlg
-        Dim ris As DialogResult
 
         ' Must reload before CercaModifiche, so the comparison uses the stored state at save time
         ' rather than at load time.
@@ -173,9 +172,7 @@ Public Class fConfUsciteClass
             If Not mLang Is Nothing Then
                 lDlg.UpdateLanguage(mLang)
             End If
-            ris = lDlg.ShowDialog
-
-            Select Case ris
+            Select Case lDlg.ShowDialog
                 Case DialogResult.OK
                     Call MyBase.Salva(e)
                     ' Runs after a successful base save (which clears mMod). It compares against
@@ -195,7 +192,6 @@ Public Class fConfUsciteClass
 
     Public Overrides Sub BaseFormClosing(ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Dim lDlg As fModificheDlg
-        Dim ris As DialogResult
 
         ' When mExitSalva is False, closing skips every save and apply prompt.
         If Not mExitSalva Then Exit Sub
@@ -211,9 +207,7 @@ Public Class fConfUsciteClass
                         If Not mLang Is Nothing Then
                             lDlg.UpdateLanguage(mLang)
                         End If
-                        ris = lDlg.ShowDialog
-
-                        Select Case ris
+                        Select Case lDlg.ShowDialog
                             Case DialogResult.OK
                                 If MyTableColl.SalvaDati() Then
                                     Call CustomElementiSalvati()
@@ -336,7 +330,7 @@ Public Class fConfUsciteClass
         Dim RisInt As Int32
         Dim myDisp As cDispositivo
         With myObj
-            myDisp = ListaDisp.Tipi.Item(.Dispositivo.ToString)
+            myDisp = ListaDisp.Tipi.Item(.Dispositivo)
             Dgw.Rows.Add(.ID, .NomeUscita, _
                            StringaTipoAbilita(.Abilitato), _
                            StringaTipoAbilita(.InManutenzione), _

@@ -91,13 +91,9 @@ Public Class fNuovaPagina
 
     Function MyShowDialog(ByVal iNuovo As Boolean) As System.Windows.Forms.DialogResult Implements IMyDlgForm(Of cPaginaTrend).MyShowDialog
 
-        Dim risp As DialogResult
-
         mNuovo = iNuovo
         ' Load reads mNuovo, so it has to be set before ShowDialog raises Load.
-        risp = ShowDialog()
-
-        MyShowDialog = risp
+        MyShowDialog = ShowDialog()
     End Function
 
     Private Sub fNuovaPagina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -105,7 +101,6 @@ Public Class fNuovaPagina
         Dim f As Integer
         Dim myCanale As cIngresso
         Dim myCanF As cIngresso
-        Dim myAbilita As Boolean = False
         Dim i2 As Integer
         Dim myTr As cIngresso
         Dim myTrF As cIngresso
@@ -191,12 +186,7 @@ Public Class fNuovaPagina
             MyCBIng(i).Items.Add(mNessuno)
 
             ' When groups are enabled, only channels whose groups the user belongs to are listed.
-            If mAbilitaGruppi Then
-                myAbilita = False
-            Else
-                myAbilita = True
-            End If
-            If myAbilita Then
+            If Not mAbilitaGruppi Then
                 For Each myCanale In ListaCan.Tipi.Values
                     MyCBIng(i).Items.Add(myCanale.ID)
                 Next
@@ -216,12 +206,7 @@ Public Class fNuovaPagina
             MyCBTr(i2).Items.Clear()
             MyCBTr(i2).Items.Add(mNessuno)
 
-            If mAbilitaGruppi Then
-                myAbilita = False
-            Else
-                myAbilita = True
-            End If
-            If myAbilita Then
+            If Not mAbilitaGruppi Then
                 For Each myTr In ListaCan.Tipi.Values
                     MyCBTr(i2).Items.Add(myTr.ID)
                 Next
@@ -439,10 +424,7 @@ Public Class fNuovaPagina
     ''' equality also compares the colour's name, so FromArgb(Red) would not match Color.Red.
     ''' </summary>
     Private Sub AggiornaSelezioneColore(ByVal index As Integer)
-        Dim mycolore As Drawing.Color
-
-        mycolore = MylCol(index).BackColor
-        Select Case mycolore.ToArgb
+        Select Case MylCol(index).BackColor.ToArgb
             Case Drawing.Color.Red.ToArgb
                 MyCBCol(index).SelectedIndex = 0
             Case Drawing.Color.Lime.ToArgb
@@ -590,7 +572,7 @@ Public Class fNuovaPagina
                 If myAll = cIngresso.TIPO_ALLARME.TALL_NO Then
                     MylAll(index).Text = mNo
                 Else
-                    MylAll(index).Text = StringaTipoAllarme(CType(myAll, cIngresso.TIPO_ALLARME)) & " " & myTr.SetPoint(myNumAll)
+                    MylAll(index).Text = StringaTipoAllarme(myAll) & " " & myTr.SetPoint(myNumAll)
                 End If
 
             End If

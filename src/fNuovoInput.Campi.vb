@@ -7,11 +7,9 @@ Partial Public Class fNuovoInput
 
     Private Function ValidaCampi() As Boolean
         Dim res As Boolean = True
-        Dim s As cImpSeriale
         Dim d As cDispositivo
         Dim l As String
         Dim i As Integer
-        Dim a As cIngresso
 
         ' This insert runs before any check, so it happens even when validation then fails.
         If Not ListaSer.Tipi.Contains(MySer.Key) Then ListaSer.Inserisci(MySer)
@@ -454,30 +452,30 @@ Partial Public Class fNuovoInput
                 MyNUDSp(i).Value = MyIngr.SetPoint(i)
                 MyNUDRit(i).Value = MyIngr.Ritardo(i)
                 If MyIngr.Attivita1(i) < 7 Then
-                    MyCBAz(i, 0).SelectedIndex = CInt(MyIngr.Attivita1(i))
+                    MyCBAz(i, 0).SelectedIndex = MyIngr.Attivita1(i)
                 Else
-                    MyCBAz(i, 0).SelectedIndex = CInt(MyIngr.Attivita1(i)) - 7
+                    MyCBAz(i, 0).SelectedIndex = MyIngr.Attivita1(i) - 7
                 End If
                 MyCBUscita(i, 0).SelectedItem = MyIngr.Uscita1(i)
                 If MyIngr.Attivita2(i) < 7 Then
-                    MyCBAz(i, 1).SelectedIndex = CInt(MyIngr.Attivita2(i))
+                    MyCBAz(i, 1).SelectedIndex = MyIngr.Attivita2(i)
                 Else
-                    MyCBAz(i, 1).SelectedIndex = CInt(MyIngr.Attivita2(i)) - 7
+                    MyCBAz(i, 1).SelectedIndex = MyIngr.Attivita2(i) - 7
                 End If
                 MyCBUscita(i, 1).SelectedItem = MyIngr.Uscita2(i)
             Next
             MyNUDRit(4).Value = MyIngr.Ritardo(4)
             MyCBCrit(4).SelectedIndex = MyIngr.Criticita(4)
             If MyIngr.Attivita1(4) < 7 Then
-                MyCBAz(4, 0).SelectedIndex = CInt(MyIngr.Attivita1(4))
+                MyCBAz(4, 0).SelectedIndex = MyIngr.Attivita1(4)
             Else
-                MyCBAz(4, 0).SelectedIndex = CInt(MyIngr.Attivita1(4)) - 7
+                MyCBAz(4, 0).SelectedIndex = MyIngr.Attivita1(4) - 7
             End If
             MyCBUscita(4, 0).SelectedItem = MyIngr.Uscita1(4)
             If MyIngr.Attivita2(4) < 7 Then
-                MyCBAz(4, 1).SelectedIndex = CInt(MyIngr.Attivita2(4))
+                MyCBAz(4, 1).SelectedIndex = MyIngr.Attivita2(4)
             Else
-                MyCBAz(4, 1).SelectedIndex = CInt(MyIngr.Attivita2(4)) - 7
+                MyCBAz(4, 1).SelectedIndex = MyIngr.Attivita2(4) - 7
             End If
             MyCBUscita(4, 1).SelectedItem = MyIngr.Uscita2(4)
 

@@ -420,7 +420,6 @@ Partial Public Class fNuovoInput
     End Sub
 
     Private Sub bCanc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCanc.Click
-        Dim ImStr As String = ""
         Dim Ex As Exception
 
         ' All three attachment kinds (image, procedure, various) are stored by file name only, in
@@ -428,8 +427,7 @@ Partial Public Class fNuovoInput
         ' deletion fails, it stays and the error is shown.
         If MyIngr.Immagine <> "" Then
             Try
-                ImStr = MyIngr.Immagine
-                My.Computer.FileSystem.DeleteFile(mSaveDirectory & "\Immagini\" & ImStr)
+                My.Computer.FileSystem.DeleteFile(mSaveDirectory & "\Immagini\" & MyIngr.Immagine)
                 MyIngr.Immagine = ""
                 lImmagine.Text = IMM_MESS
             Catch Ex
@@ -467,12 +465,10 @@ Partial Public Class fNuovoInput
     End Sub
 
     Private Sub bCancProc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCancProc.Click
-        Dim ImStr As String = ""
         Dim Ex As Exception
         If MyIngr.Procedura <> "" Then
             Try
-                ImStr = MyIngr.Procedura
-                My.Computer.FileSystem.DeleteFile(mSaveDirectory & "\Immagini\" & ImStr)
+                My.Computer.FileSystem.DeleteFile(mSaveDirectory & "\Immagini\" & MyIngr.Procedura)
 
                 MyIngr.Procedura = ""
                 lProcedura.Text = FILE_MESS
@@ -509,12 +505,10 @@ Partial Public Class fNuovoInput
 
     Private Sub bCancVarie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCancVarie.Click
 
-        Dim ImStr As String = ""
         Dim Ex As Exception
         If MyIngr.Varie <> "" Then
             Try
-                ImStr = MyIngr.Varie
-                My.Computer.FileSystem.DeleteFile(mSaveDirectory & "\Immagini\" & ImStr)
+                My.Computer.FileSystem.DeleteFile(mSaveDirectory & "\Immagini\" & MyIngr.Varie)
 
                 MyIngr.Varie = ""
                 lVarie.Text = FILE_MESS
@@ -543,7 +537,6 @@ Partial Public Class fNuovoInput
         ' channel, according to tipo. Because only the name is kept, two attachments with the same
         ' file name share one stored file.
         Dim NomeFile As String = ""
-        Dim RValue As DialogResult
         Dim Ex As Exception
         ' True by default, so the copy goes ahead without asking when no file of that name exists
         ' yet.
@@ -560,8 +553,7 @@ Partial Public Class fNuovoInput
 
         ofdCanali.InitialDirectory = "C:\"
 
-        RValue = ofdCanali.ShowDialog
-        If RValue = DialogResult.OK Then
+        If ofdCanali.ShowDialog = DialogResult.OK Then
             If ofdCanali.FileName <> "" Then
                 Try
 
