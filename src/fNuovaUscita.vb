@@ -103,7 +103,7 @@ Public Class fNuovaUscita
         Else
             ' Indexes 1 and 2 are Ethernet/Seriale and Ethernet in the order built in Load. Index
             ' 3 keeps a phone number in tbNodoIp, so it is not parsed as an address.
-            If cbCom.SelectedIndex = 1 Or cbCom.SelectedIndex = 2 Then
+            If cbCom.SelectedIndex = cIngresso.TIPO_COM.TC_ETHERNETSERIALE Or cbCom.SelectedIndex = cIngresso.TIPO_COM.TC_ETHERNET Then
                 Dim str As String = Trim(tbNodoIp.Text)
                 Dim ip As Net.IPAddress = Net.IPAddress.Any
                 ' TryParse also accepts short or IPv6 forms: "10" parses as 0.0.0.10.

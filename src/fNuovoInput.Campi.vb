@@ -19,7 +19,7 @@ Partial Public Class fNuovoInput
         Else
             ' Indices 1 and 2 are the two Ethernet link types, in the order cbCom is filled.
             ' Serial links skip the IP check.
-            If cbCom.SelectedIndex = 1 Or cbCom.SelectedIndex = 2 Then
+            If cbCom.SelectedIndex = cIngresso.TIPO_COM.TC_ETHERNETSERIALE Or cbCom.SelectedIndex = cIngresso.TIPO_COM.TC_ETHERNET Then
                 Dim Ip As IPAddress = IPAddress.Any
                 If IPAddress.TryParse(Trim(tbNodoIp.Text), Ip) = False Then
                     MsgBox(mIPInvalido, MsgBoxStyle.Information, Me.Text)
@@ -548,7 +548,7 @@ Partial Public Class fNuovoInput
     ''' Type index 0 disables the whole row and resets both actions to the first entry.
     ''' </summary>
     Private Sub ChangeAllarm(ByVal All As Integer)
-        If MyCBAll(All).SelectedIndex = 0 Then
+        If MyCBAll(All).SelectedIndex = cIngresso.TIPO_ALLARME.TALL_NO Then
             MyNUDSp(All).Enabled = False
             MyNUDRit(All).Enabled = False
             MyCBCrit(All).Enabled = False
@@ -561,7 +561,7 @@ Partial Public Class fNuovoInput
         Else
             ' Index 1 is the digital input type, for which the setpoint is not enabled here. An
             ' already enabled setpoint is not disabled in this branch.
-            If cbTipoIngresso.SelectedIndex <> 1 Then MyNUDSp(All).Enabled = True
+            If cbTipoIngresso.SelectedIndex <> cIngresso.TIPO_INGRESSO.TI_DIGITALE Then MyNUDSp(All).Enabled = True
             MyNUDRit(All).Enabled = True
             MyCBCrit(All).Enabled = True
             MyCBAz(All, 0).Enabled = True

@@ -10,11 +10,11 @@ Partial Public Class fNuovoInput
     ' ****** Gestione dell'interfaccia grafica ********
     ' *************************************************
     Private Sub cbTipoIngresso_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbTipoIngresso.SelectedIndexChanged
-        ' The selected index decides the input type: 0 analog, 1 digital, 2 formula, 3 other. Each
-        ' branch resets the alarm level choices, so changing the type discards the alarm levels
-        ' already chosen.
+        ' The selected index decides the input type: 0 analog, 1 digital, 2 formula, 3 totaliser.
+        ' Each branch resets the alarm level choices, so changing the type discards the alarm
+        ' levels already chosen.
         Select Case cbTipoIngresso.SelectedIndex
-            Case 0 : 'Analogico
+            Case cIngresso.TIPO_INGRESSO.TI_ANALOGICO
                 VisCtl(True)
                 'Prendo la vistalabel 
                 Label7.Text = mDispositivo
@@ -47,7 +47,7 @@ Partial Public Class fNuovoInput
 
                 AbDataLogger()
 
-            Case 1 ' Digitale
+            Case cIngresso.TIPO_INGRESSO.TI_DIGITALE
                 VisCtl(True)
                 'Prendo la vistalabel 
                 Label7.Text = mDispositivo
@@ -83,7 +83,7 @@ Partial Public Class fNuovoInput
 
                 AbDataLogger()
 
-            Case 2 ' Formula
+            Case cIngresso.TIPO_INGRESSO.TI_FUNZIONEMATH
                 ' Formula and other inputs have no physical device. The device controls are hidden
                 ' and data logging is disabled, because logging depends on a device variable.
                 VisFormula(True)
@@ -108,7 +108,7 @@ Partial Public Class fNuovoInput
                     MyCBAll(i).SelectedIndex = 0
                 Next
 
-            Case 3 'Altro
+            Case cIngresso.TIPO_INGRESSO.TI_TOTALIZZATORE
                 VisFormula(False)
                 VisSorgente(True)
                 Label7.Text = mSorgente
@@ -186,7 +186,7 @@ Partial Public Class fNuovoInput
         ' serial node, 2 IP, 3 cellular through a serial port. When mBloccoIndirizzo is set, the
         ' address fields stay disabled whatever the type.
         Select Case cbCom.SelectedIndex
-            Case 3 ' + cerca la porta seriale      
+            Case cIngresso.TIPO_COM.TC_SERIALECELLULARE ' + cerca la porta seriale
                 ' In cellular mode tbNodoIp holds a phone number, not an IP, and the port comes
                 ' from cbPorta.
                 If mBloccoIndirizzo Then
@@ -201,7 +201,7 @@ Partial Public Class fNuovoInput
                 cbPorta.Enabled = True
                 nudNodoSeriale.Enabled = False
                 Label4.Text = mPortaCell
-            Case 2 ' IP
+            Case cIngresso.TIPO_COM.TC_ETHERNET
                 If mBloccoIndirizzo Then
                     tbNodoIp.Enabled = False
                     nudPorta.Enabled = False
@@ -217,7 +217,7 @@ Partial Public Class fNuovoInput
                 cbPorta.Enabled = False
                 nudNodoSeriale.Enabled = False
                 Label4.Text = mPortaIP
-            Case 1
+            Case cIngresso.TIPO_COM.TC_ETHERNETSERIALE
                 If mBloccoIndirizzo Then
                     tbNodoIp.Enabled = False
                     nudPorta.Enabled = False
@@ -232,7 +232,7 @@ Partial Public Class fNuovoInput
                 cbPorta.Enabled = False
                 nudNodoSeriale.Enabled = True
                 Label4.Text = mPortaIP
-            Case 0
+            Case cIngresso.TIPO_COM.TC_SERIALE
                 tbNodoIp.Enabled = False
                 nudPorta.Enabled = False
                 If mBloccoIndirizzo Then
