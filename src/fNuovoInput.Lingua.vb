@@ -13,7 +13,7 @@ Partial Public Class fNuovoInput
     ''' <remarks></remarks>
     Enum TIPO_FILE
         TF_LOC 'File di localizzazione
-        TF_PROC 'File di Processing
+        TF_PROC 'File di procedura
         TF_VAR 'File Varie
     End Enum
 
